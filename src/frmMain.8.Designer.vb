@@ -1,0 +1,57 @@
+Partial Class frmMain
+	Inherits C1.Win.C1Ribbon.C1RibbonForm
+
+    Friend WithEvents ctmnuMarkerSize As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink51 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ctmnuCopyChartTime As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink52 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ctmnuSaveChartTime As C1.Win.C1Command.C1Command
+    Friend WithEvents ctmnuChartCumulative As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents C1CommandLink61 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2YAxisScale As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink69 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2YAxisLinear As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink71 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2YAxisLog As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink62 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2Y2AxisScale As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink70 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2Y2AxisLinear As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink72 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2Y2AxisLog As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink63 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2Axis As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink73 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisNone As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink74 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisOilcut As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink75 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisWatercut As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink76 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisWOR As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink77 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisGOR As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink78 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisCGR As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink79 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisGWR As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink84 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SetY2AxisVoidageCum As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink64 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2Regress As C1.Win.C1Command.C1CommandMenu
+    Friend WithEvents C1CommandLink80 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2SelectPoints As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink81 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents cmnu2EndSelection As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink65 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ctmnu2MarkerSize As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink67 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ctmnuCopyChartCumulative As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink68 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ctmnuSaveChartCumulative As C1.Win.C1Command.C1Command
+    Friend WithEvents ctmnuChartPrediction As C1.Win.C1Command.C1ContextMenu
+    Friend WithEvents C1CommandLink88 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ctmnuCopyChartPrediction As C1.Win.C1Command.C1Command
+    Friend WithEvents C1CommandLink89 As C1.Win.C1Command.C1CommandLink
+    Friend WithEvents ctmnuSaveChartPrediction As C1.Win.C1Command.C1Command
+End Class
