@@ -2,6 +2,8 @@ Option Strict On
 Option Explicit On
 
 
+Namespace My
+
 <Global.System.CodeDom.Compiler.GeneratedCodeAttribute("Microsoft.VisualStudio.Editors.SettingsDesigner.SettingsSingleFileGenerator", "9.0.0.0"), _
  Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)> _
 Partial Friend NotInheritable Class MySettings
@@ -978,3 +980,18 @@ Partial Friend NotInheritable Class MySettings
     End Property
 
 End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(), _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()> _
+    Friend Module MySettingsProperty
+
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
+        Friend ReadOnly Property Settings() As Global.UKFields.My.MySettings
+            Get
+                Return Global.UKFields.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+
+End Namespace

@@ -367,6 +367,12 @@ End Module
 #Region "Old Version Treeview"
 
 ''' <summary>
+''' One entry of TableSourceCollection.
+''' </summary>
+Public Class TableSource
+End Class
+
+''' <summary>
 ''' Typed wrapper over CollectionBase. An index outside the list throws ArgumentOutOfRangeException.
 ''' </summary>
 Public Class TableSourceCollection

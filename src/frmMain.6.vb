@@ -50,18 +50,21 @@ Partial Public Class frmMain
     Private calc_cOilcutOilCum() As Double
     Private calc_cOilcutWaterRate() As Double
     Private calc_cOilcutWaterCum() As Double
+    Private calc_cOilcut() As Double
     Private ccOilcutMonths As Integer
     Private calc_cWatercutMonth() As Date
     Private calc_cWatercutOilRate() As Double
     Private calc_cWatercutOilCum() As Double
     Private calc_cWatercutWaterRate() As Double
     Private calc_cWatercutWaterCum() As Double
+    Private calc_cWatercut() As Double
     Private ccWatercutMonths As Integer
     Private calc_cWORMonth() As Date
     Private calc_cWOROilRate() As Double
     Private calc_cWOROilCum() As Double
     Private calc_cWORWaterRate() As Double
     Private calc_cWORWaterCum() As Double
+    Private calc_cWOR() As Double
     Private ccWORMonths As Integer
 
 #End Region
