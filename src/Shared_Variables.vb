@@ -185,6 +185,8 @@ Module Shared_Variables
 
     'Purpose given name is file...
     Public Function FileExists(ByRef FullFileName As String) As Boolean
+        ' Mono's FileOpen creates a missing file in Binary mode, even for read access.
+        If Not System.IO.File.Exists(FullFileName) Then Return False
         On Error GoTo L0
         ' The file is opened with read access and a read lock. A missing file, a file locked by
         ' another process, or file number 1 already being open all end at L0 and return False.

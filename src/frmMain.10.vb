@@ -403,9 +403,7 @@ Partial Class frmMain
                         End If
                     Next
 
-                    ' In the gas branch, the two gas prediction series are filled according to
-                    ' CalcRateGas and CalcCumGas, but their Enabled value is not set again after
-                    ' being set to False above.
+                    .Series("Time Analysis Gas Rate").Enabled = CalcRateGas
                     If CalcRateGas Then
                         For i = 0 To cGasMonths
                             If calc_GasRate(i) > 0 Then
@@ -416,6 +414,7 @@ Partial Class frmMain
                         Next
                     End If
 
+                    .Series("Cumulative Analysis Gas Rate").Enabled = CalcCumGas
                     If CalcCumGas Then
                         For i = 0 To ccGasMonths
                             If calc_cGasRate(i) > 0 Then

@@ -503,6 +503,42 @@ L1:
 			MessageBox.Show(ex.Message, APP_NAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
 		End Try
 	End Sub
+
+	''' <summary>
+	''' Saves a picture of the whole main window in the formats SaveChart offers. The window is
+	''' drawn after the dialog has closed, so the dialog is not in the picture.
+	''' </summary>
+	Private Sub btnScreenCapture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScreenCapture.Click
+		Try
+			With SaveFileDialog1
+				.Title = "Save Screen Capture As ..."
+				.AddExtension = True
+				.CheckPathExists = True
+				.CreatePrompt = False
+				.OverwritePrompt = True
+				.ValidateNames = True
+				.DefaultExt = "PNG"
+				.Filter = "PNG (Portable Network Graphics) file (*.png)|*.png|Bitmap file (*.bmp)|*.bmp|JPEG file (*.jpg)|*.jpg"
+				.FileName = ""
+				If .ShowDialog = Windows.Forms.DialogResult.OK Then
+					Dim bmp As Bitmap = New Bitmap(Me.Width, Me.Height)
+					Me.DrawToBitmap(bmp, New Rectangle(0, 0, Me.Width, Me.Height))
+					' Any ending other than bmp or jpg is written as PNG.
+					If .FileName.ToLower.EndsWith("bmp") Then
+						bmp.Save(.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
+					ElseIf .FileName.ToLower.EndsWith("jpg") Then
+						bmp.Save(.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+					Else
+						bmp.Save(.FileName, System.Drawing.Imaging.ImageFormat.Png)
+					End If
+					bmp.Dispose()
+					MessageBox.Show("Screen capture saved successfully", APP_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
+				End If
+			End With
+		Catch ex As Exception
+			MessageBox.Show(ex.Message, APP_NAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
+		End Try
+	End Sub
 #End Region
 
 #Region " ******* Chart Cumulative Control Menu *******"

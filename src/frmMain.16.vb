@@ -255,6 +255,59 @@ Partial Public Class frmMain
             chartTime.Invalidate()
         End If
     End Sub
+    ''' <summary>
+    ''' Starts picking two points on the oil (index 0) or gas (index 1) rate plot. The count
+    ''' restarts, so the next two clicks fill columns 1 and 2 of that fluid's row, and the old
+    ''' picks and fitted line are taken off the chart.
+    ''' </summary>
+    Private Sub cmnuSelectPoints_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmnuSelectPoints.Click
+        If cboChartTime.SelectedIndex = 0 Then
+            SelectPoints1a = True
+            SelectNumberPoints1a = 0
+        ElseIf cboChartTime.SelectedIndex = 1 Then
+            SelectPoints1b = True
+            SelectNumberPoints1b = 0
+        Else
+            Exit Sub
+        End If
+        With chartTime
+            If .Series.GetIndex("Decline Regression") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression"))
+            If .Series.GetIndex("Decline Regression2") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression2"))
+            .Series.Add("Decline Regression")
+            .Series("Decline Regression").Type = SeriesChartType.Point
+            .Series("Decline Regression").MarkerStyle = Shared_Variables.SelectMarkerRegression
+            .Series("Decline Regression").BorderWidth = 2
+            .Series("Decline Regression").MarkerSize = Shared_Variables.MarkerSize
+            .Series("Decline Regression").Color = Shared_Variables.SelectColorRegression
+        End With
+    End Sub
+    Private Sub cmnuEndSelection_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmnuEndSelection.Click
+        EndSelection()
+    End Sub
+    ''' <summary>
+    ''' Stops picking on the time chart. The fit inputs are filled only when the fluid shown has
+    ''' both of its picks, so ending early leaves them as they were.
+    ''' </summary>
+    Private Sub EndSelection()
+        Dim Picked As Boolean = (cboChartTime.SelectedIndex = 0 And SelectNumberPoints1a = 2) Or (cboChartTime.SelectedIndex = 1 And SelectNumberPoints1b = 2)
+        SelectPoints1a = False
+        SelectPoints1b = False
+        If Picked Then Best_Fit()
+    End Sub
+    ''' <summary>
+    ''' Turns the two picks of the fluid shown (row 1 oil, row 2 gas) into the inputs that
+    ''' btnCalcDecRate_Click reads: the first and second rates, the days between them and the
+    ''' volume produced between them.
+    ''' </summary>
+    Private Sub Best_Fit()
+        Dim k As Integer = cboChartTime.SelectedIndex + 1
+        If k < 1 Or k > 2 Then Exit Sub
+        ' Val reads these boxes back, so they carry no thousands separators.
+        txtQi.Text = Format(SelectQ(k, 1), "0.####")
+        txtQf.Text = Format(SelectQ(k, 2), "0.####")
+        txtTime.Text = CStr(DateDiff(DateInterval.Day, SelectT(k, 1), SelectT(k, 2)))
+        txtNp.Text = Format(SelectNp(k, 2) - SelectNp(k, 1), "0.####")
+    End Sub
 
     Private Sub chartCumulative_AxisScrollBarClicked(ByVal sender As Object, ByVal e As Dundas.Charting.WinControl.ScrollBarEventArgs) Handles chartCumulative.AxisScrollBarClicked
         If e.ButtonType = ScrollBarButtonType.ZoomReset Then
@@ -473,6 +526,107 @@ Partial Public Class frmMain
             ' Force chart re-drawing
             chartCumulative.Invalidate()
         End If
+    End Sub
+    ''' <summary>
+    ''' Starts picking two points on the cumulative plot shown (index 0 to 4, flags 2a to 2e).
+    ''' The Np/N plot (index 5) has no picking.
+    ''' </summary>
+    Private Sub cmnu2SelectPoints_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmnu2SelectPoints.Click
+        Select Case cboChartCumulative.SelectedIndex
+            Case 0 : SelectPoints2a = True : SelectNumberPoints2a = 0
+            Case 1 : SelectPoints2b = True : SelectNumberPoints2b = 0
+            Case 2 : SelectPoints2c = True : SelectNumberPoints2c = 0
+            Case 3 : SelectPoints2d = True : SelectNumberPoints2d = 0
+            Case 4 : SelectPoints2e = True : SelectNumberPoints2e = 0
+            Case Else : Exit Sub
+        End Select
+        With chartCumulative
+            If .Series.GetIndex("Decline Regression") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression"))
+            If .Series.GetIndex("Decline Regression2") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression2"))
+            .Series.Add("Decline Regression")
+            .Series("Decline Regression").Type = SeriesChartType.Point
+            .Series("Decline Regression").MarkerStyle = Shared_Variables.SelectMarkerRegression
+            .Series("Decline Regression").BorderWidth = 2
+            .Series("Decline Regression").MarkerSize = Shared_Variables.MarkerSize
+            .Series("Decline Regression").Color = Shared_Variables.SelectColorRegression
+        End With
+    End Sub
+    Private Sub cmnu2EndSelection_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmnu2EndSelection.Click
+        EndSelection2()
+    End Sub
+    ''' <summary>
+    ''' Stops picking on the cumulative chart. The line is fitted only when the plot shown has
+    ''' both of its picks.
+    ''' </summary>
+    Private Sub EndSelection2()
+        Dim Picked As Boolean
+        Select Case cboChartCumulative.SelectedIndex
+            Case 0 : Picked = (SelectNumberPoints2a = 2)
+            Case 1 : Picked = (SelectNumberPoints2b = 2)
+            Case 2 : Picked = (SelectNumberPoints2c = 2)
+            Case 3 : Picked = (SelectNumberPoints2d = 2)
+            Case 4 : Picked = (SelectNumberPoints2e = 2)
+        End Select
+        SelectPoints2a = False
+        SelectPoints2b = False
+        SelectPoints2c = False
+        SelectPoints2d = False
+        SelectPoints2e = False
+        If Picked Then Best_Fit2()
+    End Sub
+    ''' <summary>
+    ''' Fits the straight line y = mGradient * cumulative + cIntercept through the two picks of
+    ''' the plot shown (row k = combo index + 1), with y = Log10 of the value when
+    ''' chkLogRegression is ticked, and draws it over the picked range. btnPredict2_Click and
+    ''' btnSaveForecast_Click read the results.
+    ''' </summary>
+    Private Sub Best_Fit2()
+        Dim k As Integer = cboChartCumulative.SelectedIndex + 1
+        Dim y1, y2 As Double
+        Dim i As Integer
+        If k < 1 Or k > 5 Then Exit Sub
+        RegressLogY(k) = chkLogRegression.Checked
+        ' Two picks at the same cumulative, or a log of a value at or below zero, give no line.
+        If SelectCumX(k, 1) = SelectCumX(k, 2) Or (RegressLogY(k) And (SelectCumY(k, 1) <= 0 Or SelectCumY(k, 2) <= 0)) Then Exit Sub
+        y1 = SelectCumY(k, 1)
+        y2 = SelectCumY(k, 2)
+        If RegressLogY(k) Then
+            y1 = Math.Log10(y1)
+            y2 = Math.Log10(y2)
+        End If
+        mGradient(k) = (y2 - y1) / (SelectCumX(k, 2) - SelectCumX(k, 1))
+        cIntercept(k) = y1 - mGradient(k) * SelectCumX(k, 1)
+        ' Full precision, since Val reads the gradient and intercept back for the prediction.
+        txtGradient.Text = CStr(mGradient(k))
+        txtIntercept.Text = CStr(cIntercept(k))
+        ' The cumulative at which the fitted y reaches zero.
+        If mGradient(k) <> 0 Then
+            txtXIntercept.Text = Format(-cIntercept(k) / mGradient(k), "#,##0.0")
+        Else
+            txtXIntercept.Text = ""
+        End If
+
+        ' 101 points from the first pick to the second, as 10^y when y is a log.
+        For i = 1 To 101
+            fitX(i) = SelectCumX(k, 1) + (SelectCumX(k, 2) - SelectCumX(k, 1)) * (i - 1) / 100
+            fitY(i) = mGradient(k) * fitX(i) + cIntercept(k)
+            If RegressLogY(k) Then fitY(i) = 10 ^ fitY(i)
+        Next i
+        With chartCumulative
+            If .Series.GetIndex("Decline Regression2") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression2"))
+            .Series.Add("Decline Regression2")
+            .Series("Decline Regression2").Type = SeriesChartType.Line
+            .Series("Decline Regression2").MarkerStyle = MarkerStyle.None
+            .Series("Decline Regression2").BorderWidth = 2
+            .Series("Decline Regression2").MarkerSize = Shared_Variables.MarkerSize
+            .Series("Decline Regression2").Color = Shared_Variables.SelectColorRegression
+            .Series("Decline Regression2").ShowInLegend = False
+            .Series("Decline Regression2").ShadowOffset = Shared_Variables.SeriesShadowOffset
+            For i = 1 To 101
+                .Series("Decline Regression2").Points.AddXY(fitX(i), fitY(i))
+            Next i
+            .Invalidate()
+        End With
     End Sub
 
 #End Region

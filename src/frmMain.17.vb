@@ -63,7 +63,6 @@ Partial Public Class frmMain
                 DispWater = False
                 DispLiquid = False
                 DispWINJ = False
-                DispVoidage = False
                 If UKFieldsUnits = 0 Then
                     Title = "Oil Production Rate [bbls/d]"
                     lblUltRecovery.Text = "Ultimate Recovery [mmstb]"
@@ -117,7 +116,6 @@ Partial Public Class frmMain
                 DispWater = False
                 DispLiquid = False
                 DispWINJ = False
-                DispVoidage = False
                 If UKFieldsUnits = 0 Then
                     Title = "Gas Production Rate [Mcf/d]"
                     lblUltRecovery.Text = "Ultimate Recovery [bcf]"
@@ -163,7 +161,6 @@ Partial Public Class frmMain
                 DispWater = True
                 DispLiquid = False
                 DispWINJ = False
-                DispVoidage = False
                 If UKFieldsUnits = 0 Then
                     Title = "Water Production Rate [bbls/d]"
                 Else
@@ -192,7 +189,6 @@ Partial Public Class frmMain
                 DispWater = False
                 DispLiquid = True
                 DispWINJ = False
-                DispVoidage = False
                 If UKFieldsUnits = 0 Then
                     Title = "Liquid Production Rate [bbls/d]"
                 Else
@@ -216,7 +212,6 @@ Partial Public Class frmMain
                 DispWater = False
                 DispLiquid = False
                 DispWINJ = True
-                DispVoidage = False
                 If UKFieldsUnits = 0 Then
                     Title = "Water Injection Rate [bbls/d]"
                 Else

@@ -51,7 +51,7 @@ Partial Public Class frmMain
 
         If rdoDecline1.Checked Then
             ' Exponential decline
-            DecTypeOil = "Exponential"
+            If cboChartTime.SelectedIndex = 1 Then DecTypeGas = "Exponential" Else DecTypeOil = "Exponential"
             NB = 1
             ReDim nValue(NB)
             ReDim DValue(NB)
@@ -89,7 +89,7 @@ Partial Public Class frmMain
 
         ElseIf rdoDecline2.Checked Then
             ' Harmonic decline
-            DecTypeOil = "Harmonic"
+            If cboChartTime.SelectedIndex = 1 Then DecTypeGas = "Harmonic" Else DecTypeOil = "Harmonic"
             NB = 1
             ReDim nValue(NB)
             ReDim DValue(NB)
@@ -135,7 +135,7 @@ Partial Public Class frmMain
                 Exit Sub
             End If
 
-            DecTypeOil = "Hyperbolic"
+            If cboChartTime.SelectedIndex = 1 Then DecTypeGas = "Hyperbolic" Else DecTypeOil = "Hyperbolic"
             NIters = 100
             NBrackets = 2000
             NBMAX = 20
@@ -416,7 +416,7 @@ Partial Public Class frmMain
             DeclN = Val(txtDecln.Text)
 
             ' Prediction
-            If DecTypeOil = "Hyperbolic" Then
+            If DecTypeGas = "Hyperbolic" Then
                 If cboPredQpi.SelectedIndex = 0 Then
                     ' Predict cumulative production at final production rate
                     NCumProd = QInit / ((1 - DeclN) * DeclA) * (1 - (QAband / QInit) ^ (1 - DeclN))
@@ -424,7 +424,7 @@ Partial Public Class frmMain
                     DeltaT = ((QInit / QAband) ^ (DeclN) - 1) / DeclN / DeclA
 
                 Else
-                    DeltaT = DateDiff(DateInterval.Day, SelectT(1, 1), CalcMonths(NumMonths))
+                    DeltaT = DateDiff(DateInterval.Day, SelectT(2, 1), CalcMonths(NumMonths))
                     QProj = Val(txtQi.Text) * (1 + (DeclN * Val(DeclA) * DeltaT)) ^ (-1 / DeclN)
                     ' Projected cumulative gas
                     NpProj = GasRate(NumMonths) - QProj
@@ -438,7 +438,7 @@ Partial Public Class frmMain
 
                 End If
 
-            ElseIf DecTypeOil = "Exponential" Then
+            ElseIf DecTypeGas = "Exponential" Then
                 If cboPredQpi.SelectedIndex = 0 Then
                     ' Predict cumulative production at final production rate
                     NCumProd = 1 / DeclA * (QInit - QAband)
@@ -446,7 +446,7 @@ Partial Public Class frmMain
                     DeltaT = Math.Log(QAband / QInit) / -(DeclA)
 
                 Else
-                    DeltaT = DateDiff(DateInterval.Day, SelectT(1, 1), CalcMonths(NumMonths))
+                    DeltaT = DateDiff(DateInterval.Day, SelectT(2, 1), CalcMonths(NumMonths))
                     QProj = Val(txtQi.Text) * Math.Exp(-(DeclA * DeltaT))
                     ' Projected cumulative gas
                     NpProj = GasRate(NumMonths) - QProj
@@ -460,7 +460,7 @@ Partial Public Class frmMain
 
                 End If
 
-            ElseIf DecTypeOil = "Harmonic" Then
+            ElseIf DecTypeGas = "Harmonic" Then
                 If cboPredQpi.SelectedIndex = 0 Then
                     ' Predict cumulative production at final production rate
                     NCumProd = (QInit / DeclA) * Math.Log(QInit / QAband)
@@ -468,7 +468,7 @@ Partial Public Class frmMain
                     DeltaT = ((QInit / QAband) - 1) / DeclA
 
                 Else
-                    DeltaT = DateDiff(DateInterval.Day, SelectT(1, 1), CalcMonths(NumMonths))
+                    DeltaT = DateDiff(DateInterval.Day, SelectT(2, 1), CalcMonths(NumMonths))
                     QProj = Val(txtQi.Text) / (1 + (DeclA * DeltaT))
                     ' Projected cumulative gas
                     NpProj = GasRate(NumMonths) - QProj
@@ -486,10 +486,10 @@ Partial Public Class frmMain
 
             ' Show result
             ' N production at initial production rate
-            Dim c As Double = SelectNp(1, 1)
+            Dim c As Double = SelectNp(2, 1)
             txtNpa.Text = Format(c + NCumProd, "#,##0.0")
             If DeltaT > 0 Then
-                txtTa.Text = Format(DateAdd(DateInterval.Day, DeltaT, SelectT(1, 1)), "dd-MMM-yyyy")
+                txtTa.Text = Format(DateAdd(DateInterval.Day, DeltaT, SelectT(2, 1)), "dd-MMM-yyyy")
 
             Else
                 txtTa.Text = ""

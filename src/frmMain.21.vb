@@ -227,7 +227,6 @@ Partial Public Class frmMain
 
             For LoopTimeIncr = 1 To 101
                 fitTime(LoopTimeIncr) = DateAdd(DateInterval.Day, DateIncr, fitTime(LoopTimeIncr - 1))
-                fitRate(LoopTimeIncr) = SelectQ(1, 1) * Math.Pow(1 + nValue(cboRoot.SelectedIndex + 1) * Val(DValue(cboRoot.SelectedIndex + 1)) * DateDiff(DateInterval.Day, fitTime(1), fitTime(LoopTimeIncr)), -1 / nValue(cboRoot.SelectedIndex + 1))
                 ' q = qi * (1 + n*D*t)^(-1/n) with t in days from fitTime(1), so the curve starts
                 ' at qi. The oil or gas start rate is chosen by the time chart.
                 If cboChartTime.SelectedIndex = 0 Then

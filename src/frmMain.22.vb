@@ -251,8 +251,8 @@ Partial Public Class frmMain
 				SelectNumberPoints2a = 2
 			End If
 
-			' The count is only ever raised here, never reset, so a refit runs whenever a count
-			' above 1 was set earlier, even if the current X picks are no longer both positive.
+			' A count of 2 also comes from two clicks on the chart; Query and Select Points set it
+			' back to 0.
 			If SelectNumberPoints2a > 1 Then
 				Call Best_Fit2()
 			End If

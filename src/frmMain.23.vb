@@ -178,7 +178,7 @@ Partial Public Class frmMain
           ElseIf cboPDeclineGas.SelectedIndex = 1 Then
             calc_GasRate(0) = (SelectQ(2, 1) / (1 + paValueGas * DateDiff(DateInterval.Day, SelectT(2, 1), calc_GasMonth(0))))
           ElseIf cboPDeclineGas.SelectedIndex = 2 Then
-            calc_GasRate(0) = SelectQ(2, 1) * (1 + pnValueGas * paValueGas * DateDiff(DateInterval.Day, SelectT(1, 1), calc_GasMonth(0))) ^ (-1 / pnValueGas)
+            calc_GasRate(0) = SelectQ(2, 1) * (1 + pnValueGas * paValueGas * DateDiff(DateInterval.Day, SelectT(2, 1), calc_GasMonth(0))) ^ (-1 / pnValueGas)
           End If
 
         ElseIf cboPInitRateGas.SelectedIndex = 1 Then 'Based on last rate (usually last point in chart)
@@ -186,16 +186,16 @@ Partial Public Class frmMain
           calc_GasRate(0) = GasRate(NumMonths)
 
           'This calcs for Initial value of Q
-          pPredDeltaTGas = DateDiff(DateInterval.Day, SelectT(1, 1), CalcMonths(NumMonths))
+          pPredDeltaTGas = DateDiff(DateInterval.Day, SelectT(2, 1), CalcMonths(NumMonths))
 
           If cboPDeclineGas.SelectedIndex = 0 Then
             pGasCalcRate = 0
             pGasGrad = 0
           ElseIf cboPDeclineGas.SelectedIndex = 1 Then
-            pGasCalcRate = SelectQ(1, 1) / (1 + paValueGas * pPredDeltaTGas)
+            pGasCalcRate = SelectQ(2, 1) / (1 + paValueGas * pPredDeltaTGas)
             pGasGrad = GasRate(NumMonths) - pGasCalcRate
           ElseIf cboPDeclineGas.SelectedIndex = 2 Then
-            pGasCalcRate = SelectQ(1, 1) * (1 + pnValueGas * paValueGas * pPredDeltaTGas) ^ (-1 / pnValueGas)
+            pGasCalcRate = SelectQ(2, 1) * (1 + pnValueGas * paValueGas * pPredDeltaTGas) ^ (-1 / pnValueGas)
             pGasGrad = GasRate(NumMonths) - pGasCalcRate
           End If
 
@@ -211,21 +211,21 @@ Partial Public Class frmMain
 
           If cboPDeclineGas.SelectedIndex = 0 Then
             If cboPInitRateGas.SelectedIndex = 0 Then
-              calc_GasRate(j) = SelectQ(1, 1) * Exp(-paValueGas * DateDiff(DateInterval.Day, SelectT(1, 1), calc_GasMonth(j)))
+              calc_GasRate(j) = SelectQ(2, 1) * Exp(-paValueGas * DateDiff(DateInterval.Day, SelectT(2, 1), calc_GasMonth(j)))
             ElseIf cboPInitRateGas.SelectedIndex = 1 Then
               calc_GasRate(j) = calc_GasRate(j - 1) * Exp(-paValueGas * DateDiff(DateInterval.Day, calc_GasMonth(j - 1), calc_GasMonth(j)))
             End If
           ElseIf cboPDeclineGas.SelectedIndex = 1 Then
             If cboPInitRateGas.SelectedIndex = 0 Then
-              calc_GasRate(j) = (SelectQ(1, 1) / (1 + paValueGas * DateDiff(DateInterval.Day, SelectT(1, 1), calc_GasMonth(j))))
+              calc_GasRate(j) = (SelectQ(2, 1) / (1 + paValueGas * DateDiff(DateInterval.Day, SelectT(2, 1), calc_GasMonth(j))))
             ElseIf cboPInitRateGas.SelectedIndex = 1 Then
-              calc_GasRate(j) = (SelectQ(1, 1) / (1 + paValueGas * DateDiff(DateInterval.Day, SelectT(1, 1), calc_GasMonth(j)))) + pGasGrad
+              calc_GasRate(j) = (SelectQ(2, 1) / (1 + paValueGas * DateDiff(DateInterval.Day, SelectT(2, 1), calc_GasMonth(j)))) + pGasGrad
             End If
           ElseIf cboPDeclineGas.SelectedIndex = 2 Then
             If cboPInitRateGas.SelectedIndex = 0 Then
-              calc_GasRate(j) = SelectQ(1, 1) * (1 + pnValueGas * paValueGas * DateDiff(DateInterval.Day, SelectT(1, 1), calc_GasMonth(j))) ^ (-1 / pnValueGas)
+              calc_GasRate(j) = SelectQ(2, 1) * (1 + pnValueGas * paValueGas * DateDiff(DateInterval.Day, SelectT(2, 1), calc_GasMonth(j))) ^ (-1 / pnValueGas)
             ElseIf cboPInitRateGas.SelectedIndex = 1 Then
-              calc_GasRate(j) = SelectQ(1, 1) * (1 + pnValueGas * paValueGas * DateDiff(DateInterval.Day, SelectT(1, 1), calc_GasMonth(j))) ^ (-1 / pnValueGas) + pGasGrad
+              calc_GasRate(j) = SelectQ(2, 1) * (1 + pnValueGas * paValueGas * DateDiff(DateInterval.Day, SelectT(2, 1), calc_GasMonth(j))) ^ (-1 / pnValueGas) + pGasGrad
             End If
           End If
 

@@ -100,8 +100,8 @@ Partial Public Class frmMain
 
             Else    '############## Use SI Units ##################
 
-                Me.lblSTOIIP.Text = "STOIIP [Gm³]"
-                Me.lblGIIP.Text = "GIIP [Mm³]"
+                Me.lblSTOIIP.Text = "STOIIP [Mm³]"
+                Me.lblGIIP.Text = "GIIP [Gm³]"
                 Me.lblInPlace.Text = Me.lblSTOIIP.Text
 
                 If Not IsDBNull(FoundFields(0)!STOOIP_MMBO) Then

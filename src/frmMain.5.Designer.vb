@@ -1,6 +1,9 @@
 Partial Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
     Private WithEvents c1Ribbon1 As C1.Win.C1Ribbon.C1Ribbon
     Friend WithEvents RibbonApplicationMenu1 As C1.Win.C1Ribbon.RibbonApplicationMenu
     Friend WithEvents RibbonConfigToolBar1 As C1.Win.C1Ribbon.RibbonConfigToolBar

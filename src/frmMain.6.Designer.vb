@@ -71,5 +71,7 @@ Partial Class frmMain
     Friend WithEvents txtNpa2 As System.Windows.Forms.TextBox
     Friend WithEvents lblNpa2 As System.Windows.Forms.Label
     Friend WithEvents cboChartCumulative As System.Windows.Forms.ComboBox
+    Friend WithEvents lblChartCumulative As System.Windows.Forms.Label
+    Friend WithEvents lblFieldName3 As System.Windows.Forms.Label
 
 End Class

@@ -1,5 +1,33 @@
 Partial Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
+    Friend WithEvents TabControlPredictionTables As DevComponents.DotNetBar.TabControl
+    Friend WithEvents TabPanelSetup As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents grpCumulativePred As System.Windows.Forms.GroupBox
+    Friend WithEvents lblConvertTime As System.Windows.Forms.Label
+    Friend WithEvents lblPInitValue As System.Windows.Forms.Label
+    Friend WithEvents lblPFinalValue As System.Windows.Forms.Label
+    Friend WithEvents lblCumWOR As System.Windows.Forms.Label
+    Friend WithEvents lblCumWatercut As System.Windows.Forms.Label
+    Friend WithEvents lblCumOilcut As System.Windows.Forms.Label
+    Friend WithEvents lblCumGas As System.Windows.Forms.Label
+    Friend WithEvents lblPGradient As System.Windows.Forms.Label
+    Friend WithEvents lblPIntercept As System.Windows.Forms.Label
+    Friend WithEvents lblLogYFit As System.Windows.Forms.Label
+    Friend WithEvents lblCumOil As System.Windows.Forms.Label
+    Friend WithEvents lblInpLiqRate As System.Windows.Forms.Label
+    Friend WithEvents grpRateTimePred As System.Windows.Forms.GroupBox
+    Friend WithEvents lblPInitRate As System.Windows.Forms.Label
+    Friend WithEvents lblPFinalRate As System.Windows.Forms.Label
+    Friend WithEvents lblPaValue As System.Windows.Forms.Label
+    Friend WithEvents lblPnValue As System.Windows.Forms.Label
+    Friend WithEvents lblRateTimeGas As System.Windows.Forms.Label
+    Friend WithEvents lblRateTimeOil As System.Windows.Forms.Label
+    Friend WithEvents lblPDecline As System.Windows.Forms.Label
+    Friend WithEvents TabItemSetup As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabPanelPredictionCharts As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItemPredictionCharts As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabPanelPredictionTables As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents TabItemPredictionTables As DevComponents.DotNetBar.TabItem
     Friend WithEvents btnCalcPredictions As System.Windows.Forms.Button
     Friend WithEvents txtFieldName4 As System.Windows.Forms.TextBox
     Friend WithEvents lblFieldName4 As System.Windows.Forms.Label

@@ -141,6 +141,23 @@ Partial Public Class frmMain
                 cmnu2SetY2AxisGOR.Checked = False
                 cmnu2SetY2AxisCGR.Checked = False
                 cmnu2SetY2AxisGWR.Checked = True
+            Case "Cumulative Voidage"
+                Disp2None = False
+                Disp2Oilcut = False
+                Disp2Watercut = False
+                Disp2WOR = False
+                Disp2GOR = False
+                Disp2CGR = False
+                Disp2WGR = False
+                Disp2Voidage = True
+                cmnu2SetY2AxisNone.Checked = False
+                cmnu2SetY2AxisOilcut.Checked = False
+                cmnu2SetY2AxisWatercut.Checked = False
+                cmnu2SetY2AxisWOR.Checked = False
+                cmnu2SetY2AxisGOR.Checked = False
+                cmnu2SetY2AxisCGR.Checked = False
+                cmnu2SetY2AxisGWR.Checked = False
+                cmnu2SetY2AxisVoidageCum.Checked = True
         End Select
 
         ' The Select blocks below read these copies rather than My.Settings directly.

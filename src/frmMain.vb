@@ -350,6 +350,10 @@ Partial Class frmMain
         Try
             Init_ResultBox()
 
+            AxisFont = My.Settings.AxisFont
+            AxisFontSize = My.Settings.AxisFontSize
+            LegendFont = My.Settings.LegendFont
+            LegendFontSize = My.Settings.LegendFontSize
             InitChartOptions()
             InitChartSettings(chartTime)
             InitChartSettings(chartCumulative)
@@ -479,11 +483,6 @@ Partial Class frmMain
             MakeWellSummaryTable()
 
             Update_Treeview()
-
-            AxisFont = My.Settings.AxisFont
-            AxisFontSize = My.Settings.AxisFontSize
-            LegendFont = My.Settings.LegendFont
-            LegendFontSize = My.Settings.LegendFontSize
 
             myAppSettings = New AppSettings
             Me.AdvPropertyGrid1.SelectedObject = myAppSettings
