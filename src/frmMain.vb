@@ -333,7 +333,6 @@ Partial Class frmMain
     End Sub
 
     Private Sub frmUKFields_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim myAppSettings As AppSettings
         ' If a licence file is present, the trial check is skipped entirely. An invalid licence
         ' does not fall back to the trial.
         ItsThere = FileExists(myLicenseFile)
@@ -345,7 +344,15 @@ Partial Class frmMain
             'Call sub to check thrial parameters 
             Check_Trial()
         End If
+        LoadData()
+    End Sub
 
+    ''' <summary>
+    ''' What Load does once the licence or trial check has run: charts, lists, grids, the
+    ''' database tables, the fields tree and the options grid.
+    ''' </summary>
+    Private Sub LoadData()
+        Dim myAppSettings As AppSettings
         Dim myFile As String
         Try
             Init_ResultBox()
