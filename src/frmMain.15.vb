@@ -506,7 +506,7 @@ L1:
 
 	''' <summary>
 	''' Saves a picture of the whole main window in the formats SaveChart offers. The window is
-	''' drawn after the dialog has closed, so the dialog is not in the picture.
+	''' taken after the dialog has closed, so the dialog is not in the picture.
 	''' </summary>
 	Private Sub btnScreenCapture_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnScreenCapture.Click
 		Try
@@ -521,8 +521,14 @@ L1:
 				.Filter = "PNG (Portable Network Graphics) file (*.png)|*.png|Bitmap file (*.bmp)|*.bmp|JPEG file (*.jpg)|*.jpg"
 				.FileName = ""
 				If .ShowDialog = Windows.Forms.DialogResult.OK Then
+					' The window is taken from the screen as it shows, once it has repainted where the
+					' dialog was.
+					Me.Refresh()
+					Application.DoEvents()
 					Dim bmp As Bitmap = New Bitmap(Me.Width, Me.Height)
-					Me.DrawToBitmap(bmp, New Rectangle(0, 0, Me.Width, Me.Height))
+					Using g As Graphics = Graphics.FromImage(bmp)
+						g.CopyFromScreen(Me.Location, Point.Empty, Me.Size)
+					End Using
 					' Any ending other than bmp or jpg is written as PNG.
 					If .FileName.ToLower.EndsWith("bmp") Then
 						bmp.Save(.FileName, System.Drawing.Imaging.ImageFormat.Bmp)

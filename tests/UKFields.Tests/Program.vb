@@ -43,12 +43,21 @@ Friend Module Program
         If myMain Is Nothing Then
             OnUi(Sub()
                      myMain = UKFields.My.MyProject.Forms.frmMain
-                     Dim h As IntPtr = myMain.Handle
+                     ' Every control gets its window, as on the shown form: Mono's tree, for one,
+                     ' raises AfterSelect only once it has one.
+                     MakeWindows(myMain)
                      Run(myMain, "LoadData")
                  End Sub)
         End If
         Return myMain
     End Function
+
+    Private Sub MakeWindows(ByVal c As Control)
+        Dim h As IntPtr = c.Handle
+        For Each child As Control In c.Controls
+            MakeWindows(child)
+        Next
+    End Sub
 
     ''' <summary>Calls a member of the program by name, private ones included.</summary>
     Function Run(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
@@ -70,9 +79,9 @@ Friend Module Program
 
     ''' <summary>
     ''' Runs the action on the UI thread and answers each dialog it opens with OK, as a user
-    ''' would; the texts of the dialogs are returned.
+    ''' would; the texts of the dialogs are returned. A file dialog is given fileName and saved.
     ''' </summary>
-    Function Answering(ByVal action As Action) As List(Of String)
+    Function Answering(ByVal action As Action, Optional ByVal fileName As String = Nothing) As List(Of String)
         Dim said As New List(Of String)
         OnUi(Sub()
                  Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
@@ -80,7 +89,14 @@ Friend Module Program
                                              For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                                  If f.Modal Then
                                                      said.Add(String.Join(" ", AllText(f)))
-                                                     f.DialogResult = DialogResult.OK
+                                                     Dim save As Button = AllControls(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+                                                     If fileName IsNot Nothing AndAlso save IsNot Nothing Then
+                                                         ' A file dialog: the name goes into its editable name box, then Save.
+                                                         AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                                         save.PerformClick()
+                                                     Else
+                                                         f.DialogResult = DialogResult.OK
+                                                     End If
                                                  End If
                                              Next
                                          End Sub
@@ -94,8 +110,62 @@ Friend Module Program
         Return said
     End Function
 
+    ''' <summary>The program's saved settings (My.Settings), read and set by name.</summary>
+    Function Settings() As System.Configuration.ApplicationSettingsBase
+        Dim t As Type = GetType(UKFields.frmMain).Assembly.GetType("UKFields.My.MySettings")
+        Return t.GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing, Nothing)
+    End Function
+
+    Private Iterator Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        For Each child As Control In c.Controls
+            Yield child
+            For Each grand As Control In AllControls(child)
+                Yield grand
+            Next
+        Next
+    End Function
+
+    ''' <summary>Selects a field in the tree by its name; AfterSelect runs even when it was selected already.</summary>
+    Sub ChooseField(ByVal name As String)
+        OnUi(Sub()
+                 Dim tree As TreeView = Field(Main(), "FieldView")
+                 Dim node As TreeNode = AllNodes(tree.Nodes).First(Function(n) String.Equals(n.Text, name, StringComparison.OrdinalIgnoreCase))
+                 If tree.SelectedNode Is node Then tree.SelectedNode = node.Parent
+                 tree.SelectedNode = node
+             End Sub)
+    End Sub
+
+    Private Iterator Function AllNodes(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        For Each n As TreeNode In nodes
+            Yield n
+            For Each m As TreeNode In AllNodes(n.Nodes)
+                Yield m
+            Next
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Clicks, as the mouse would, the first point of the named series drawn in the pixel column at
+    ''' that fraction of the chart's width (or the next column that has one); returns its index.
+    ''' </summary>
+    Function Pick(ByVal chart As Dundas.Charting.WinControl.Chart, ByVal series As String, ByVal fraction As Double) As Integer
+        For x As Integer = CInt(chart.Width * fraction) To chart.Width - 1
+            For y As Integer = 0 To chart.Height - 1
+                Dim hit As Dundas.Charting.WinControl.HitTestResult = chart.HitTest(x, y)
+                If hit.ChartElementType = Dundas.Charting.WinControl.ChartElementType.DataPoint AndAlso hit.Series.Name = series Then
+                    Run(chart, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+                    Return hit.PointIndex
+                End If
+            Next
+        Next
+        Throw New InvalidOperationException("No point of " & series & " drawn right of " & fraction)
+    End Function
+
     Private Iterator Function AllText(ByVal c As Control) As IEnumerable(Of String)
         If c.Text <> "" Then Yield c.Text
+        ' Mono's message box draws its message itself rather than in a child control.
+        Dim message As FieldInfo = c.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+        If message IsNot Nothing Then Yield CStr(message.GetValue(c))
         For Each child As Control In c.Controls
             For Each t As String In AllText(child)
                 Yield t
