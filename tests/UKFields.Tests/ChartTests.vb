@@ -123,8 +123,6 @@ Public Class ChartTests
 
     <Fact>
     Public Sub SaveChartWritesAPngOfTheChart()
-        ' Screen Capture is left out: it copies the window from the screen, and the tests never
-        ' show the main window.
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ukfields-" & Guid.NewGuid().ToString("N") & ".png")
         Try
             ChooseField("Ashcombe")
@@ -132,6 +130,23 @@ Public Class ChartTests
             Assert.Contains(said, Function(t) t.Contains("Active chart saved successfully"))
             Dim size As Size
             OnUi(Sub() size = Field(Main(), "chartTime").Size)
+            Using image As Image = image.FromFile(file)
+                Assert.Equal(Imaging.ImageFormat.Png.Guid, image.RawFormat.Guid)
+                Assert.Equal(size, image.Size)
+            End Using
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ScreenCaptureWritesAPngOfTheWindow()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ukfields-" & Guid.NewGuid().ToString("N") & ".png")
+        Try
+            Dim said As List(Of String) = Answering(Sub() Field(Main(), "btnScreenCapture").PerformClick(), file)
+            Assert.Contains(said, Function(t) t.Contains("Screen capture saved successfully"))
+            Dim size As Size
+            OnUi(Sub() size = Main().Size)
             Using image As Image = image.FromFile(file)
                 Assert.Equal(Imaging.ImageFormat.Png.Guid, image.RawFormat.Guid)
                 Assert.Equal(size, image.Size)
