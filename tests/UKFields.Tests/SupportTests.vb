@@ -61,21 +61,35 @@ Public Class SupportTests
     End Function
 End Class
 
-''' <summary>The About box and the licence agreement it links to.</summary>
+''' <summary>The ribbon's About and Exit buttons, and the licence agreement the About box links to.</summary>
 Public Class AboutTests
 
     <Fact>
-    Public Sub AboutBoxShowsTheAssemblyTitleDescriptionAndVersion()
-        Dim shown As String() = Nothing
-        Dim said As List(Of String) = Answering(Sub()
-                                                    Dim about As New UKFields.frmAbout
-                                                    about.Show()
-                                                    shown = {about.lblTitle.Text, about.lblDescription.Text, about.lblVersion.Text}
-                                                    about.Close()
-                                                End Sub)
-        Assert.Empty(said)
+    Public Sub AboutButtonShowsTheAssemblyTitleDescriptionAndVersion()
+        Dim form As UKFields.frmMain = Main()
+        Dim said As List(Of String) = Answering(Sub() form.AboutButton.PerformClick())
         ' AssemblyTitle and Description of src/UKFields.vbproj; VERSIONNumber is 1.
-        Assert.Equal({"UKFields", "UK oil and gas field production analysis", "Version 1"}, shown)
+        Dim about As String = Assert.Single(said)
+        Assert.Contains("UKFields", about)
+        Assert.Contains("UK oil and gas field production analysis", about)
+        Assert.Contains("Version 1", about)
+    End Sub
+
+    <Fact>
+    Public Sub ExitButtonClosesTheWindow()
+        Dim closed As Boolean
+        OnUi(Sub()
+                 Dim second As New UKFields.frmMain
+                 Try
+                     Dim h As IntPtr = second.Handle
+                     AddHandler second.FormClosed, Sub() closed = True
+                     Run(second, "LoadData")
+                     second.ExitButton.PerformClick()
+                 Finally
+                     second.Dispose()
+                 End Try
+             End Sub)
+        Assert.True(closed)
     End Sub
 
     <Fact>
