@@ -270,7 +270,14 @@ Partial Public Class frmMain
         Else
             Exit Sub
         End If
-        With chartTime
+        StartPickSeries(chartTime)
+    End Sub
+    ''' <summary>
+    ''' Takes the old picks and fitted line off the chart and gives it an empty "Decline
+    ''' Regression" point series, styled as SetupOilRateChart does, for MouseDown to add the picks to.
+    ''' </summary>
+    Private Sub StartPickSeries(ByVal chart As Chart)
+        With chart
             If .Series.GetIndex("Decline Regression") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression"))
             If .Series.GetIndex("Decline Regression2") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression2"))
             .Series.Add("Decline Regression")
@@ -540,16 +547,7 @@ Partial Public Class frmMain
             Case 4 : SelectPoints2e = True : SelectNumberPoints2e = 0
             Case Else : Exit Sub
         End Select
-        With chartCumulative
-            If .Series.GetIndex("Decline Regression") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression"))
-            If .Series.GetIndex("Decline Regression2") > -1 Then .Series.RemoveAt(.Series.GetIndex("Decline Regression2"))
-            .Series.Add("Decline Regression")
-            .Series("Decline Regression").Type = SeriesChartType.Point
-            .Series("Decline Regression").MarkerStyle = Shared_Variables.SelectMarkerRegression
-            .Series("Decline Regression").BorderWidth = 2
-            .Series("Decline Regression").MarkerSize = Shared_Variables.MarkerSize
-            .Series("Decline Regression").Color = Shared_Variables.SelectColorRegression
-        End With
+        StartPickSeries(chartCumulative)
     End Sub
     Private Sub cmnu2EndSelection_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmnu2EndSelection.Click
         EndSelection2()

@@ -123,30 +123,23 @@ Public Class ChartTests
 
     <Fact>
     Public Sub SaveChartWritesAPngOfTheChart()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ukfields-" & Guid.NewGuid().ToString("N") & ".png")
-        Try
-            ChooseField("Ashcombe")
-            Dim said As List(Of String) = Answering(Sub() Field(Main(), "ctmnuSaveChartTime").PerformClick(), file)
-            Assert.Contains(said, Function(t) t.Contains("Active chart saved successfully"))
-            Dim size As Size
-            OnUi(Sub() size = Field(Main(), "chartTime").Size)
-            Using image As Image = image.FromFile(file)
-                Assert.Equal(Imaging.ImageFormat.Png.Guid, image.RawFormat.Guid)
-                Assert.Equal(size, image.Size)
-            End Using
-        Finally
-            IO.File.Delete(file)
-        End Try
+        ChooseField("Ashcombe")
+        AssertSavesPng(Sub() Field(Main(), "ctmnuSaveChartTime").PerformClick(), "Active chart saved successfully", Field(Main(), "chartTime"))
     End Sub
 
     <Fact>
     Public Sub ScreenCaptureWritesAPngOfTheWindow()
+        AssertSavesPng(Sub() Field(Main(), "btnScreenCapture").PerformClick(), "Screen capture saved successfully", Main())
+    End Sub
+
+    ''' <summary>Answers the save dialog the action opens with a new file, which must be a PNG the size of what was saved.</summary>
+    Private Shared Sub AssertSavesPng(ByVal action As Action, ByVal message As String, ByVal saved As Control)
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ukfields-" & Guid.NewGuid().ToString("N") & ".png")
         Try
-            Dim said As List(Of String) = Answering(Sub() Field(Main(), "btnScreenCapture").PerformClick(), file)
-            Assert.Contains(said, Function(t) t.Contains("Screen capture saved successfully"))
+            Dim said As List(Of String) = Answering(action, file)
+            Assert.Contains(said, Function(t) t.Contains(message))
             Dim size As Size
-            OnUi(Sub() size = Main().Size)
+            OnUi(Sub() size = saved.Size)
             Using image As Image = image.FromFile(file)
                 Assert.Equal(Imaging.ImageFormat.Png.Guid, image.RawFormat.Guid)
                 Assert.Equal(size, image.Size)
