@@ -113,6 +113,23 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub YAxisLogAndLinearItemsSwitchTheRateAxis()
+        Dim form As UKFields.frmMain = Main()
+        Dim logarithmic As Boolean, saved As String = "", linear As Boolean = True
+        OnUi(Sub()
+                 If Not form.cmnuYAxisLinear.Checked Then form.cmnuYAxisLinear.PerformClick()
+                 form.cmnuYAxisLog.PerformClick()
+                 logarithmic = form.chartTime.ChartAreas("Default").AxisY.Logarithmic
+                 saved = UKFields.My.MySettings.Default.chartTimeYAxisUnits
+                 form.cmnuYAxisLinear.PerformClick()
+                 linear = form.chartTime.ChartAreas("Default").AxisY.Logarithmic
+             End Sub)
+        Assert.True(logarithmic)
+        Assert.Equal("Logarithmic", saved)
+        Assert.False(linear)
+    End Sub
+
+    <Fact>
     Public Sub CopyChartCopiesTheChartWithoutError()
         ChooseField("Ashcombe")
         ' Mono's X11 clipboard gives no image back in-process, so only the outcome message is read.
