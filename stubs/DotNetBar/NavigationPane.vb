@@ -111,7 +111,7 @@ Namespace DevComponents.DotNetBar
     End Class
 
     Public Class NavigationItemsCollection
-        Inherits Collection(Of BaseItem)
+        Inherits OwnedItemsCollection(Of BaseItem)
 
         Private ReadOnly _owner As NavigationPane
 
@@ -125,30 +125,11 @@ Namespace DevComponents.DotNetBar
             Next
         End Sub
 
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As BaseItem)
-            MyBase.InsertItem(index, item)
-            item.Owner = _owner
-            _owner.UpdateItems()
+        Protected Overrides Sub SetOwner(ByVal item As BaseItem, ByVal owned As Boolean)
+            item.Owner = If(owned, _owner, Nothing)
         End Sub
 
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As BaseItem)
-            Me(index).Owner = Nothing
-            MyBase.SetItem(index, item)
-            item.Owner = _owner
-            _owner.UpdateItems()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            Me(index).Owner = Nothing
-            MyBase.RemoveItem(index)
-            _owner.UpdateItems()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each item As BaseItem In Me
-                item.Owner = Nothing
-            Next
-            MyBase.ClearItems()
+        Protected Overrides Sub OnItemsChanged()
             _owner.UpdateItems()
         End Sub
     End Class

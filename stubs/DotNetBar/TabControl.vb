@@ -2,7 +2,6 @@
 ' for UKFields from its callers. TabControl paints a strip of tabs along its top and shows, of the
 ' TabControlPanels in its Controls, only the one attached to the selected TabItem. Panels and tabs
 ' may be added and attached in any order; the selection is settled whenever either changes.
-Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 
 Namespace DevComponents.DotNetBar
@@ -46,7 +45,7 @@ Namespace DevComponents.DotNetBar
 
     ''' <summary>The tabs of a TabControl, in strip order.</summary>
     Public Class TabsCollection
-        Inherits Collection(Of TabItem)
+        Inherits OwnedItemsCollection(Of TabItem)
 
         Private ReadOnly _owner As TabControl
 
@@ -54,30 +53,11 @@ Namespace DevComponents.DotNetBar
             _owner = owner
         End Sub
 
-        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As TabItem)
-            MyBase.InsertItem(index, item)
-            item.Owner = _owner
-            _owner.OnTabsChanged()
+        Protected Overrides Sub SetOwner(ByVal item As TabItem, ByVal owned As Boolean)
+            item.Owner = If(owned, _owner, Nothing)
         End Sub
 
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As TabItem)
-            Me(index).Owner = Nothing
-            MyBase.SetItem(index, item)
-            item.Owner = _owner
-            _owner.OnTabsChanged()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            Me(index).Owner = Nothing
-            MyBase.RemoveItem(index)
-            _owner.OnTabsChanged()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each item As TabItem In Me
-                item.Owner = Nothing
-            Next
-            MyBase.ClearItems()
+        Protected Overrides Sub OnItemsChanged()
             _owner.OnTabsChanged()
         End Sub
     End Class

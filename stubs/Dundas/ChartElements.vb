@@ -860,35 +860,14 @@ Namespace Dundas.Charting.WinControl
 
 #Region " Chart area, legend "
 
-    Public Class ChartArea
+    ''' <summary>A named part with a background (a colour, or a gradient to a second colour) and a shadow.</summary>
+    Public MustInherit Class FilledChartElement
         Inherits NamedChartElement
 
         Private _backColor As Color = Color.Transparent
         Private _backGradientEndColor As Color = Color.Empty
         Private _backGradientType As GradientType = GradientType.None
         Private _shadowOffset As Integer
-
-        Public Sub New()
-            AxisX = New Axis(False) With {.ParentElement = Me}
-            AxisX2 = New Axis(False) With {.ParentElement = Me}
-            AxisY = New Axis(True) With {.ParentElement = Me}
-            AxisY2 = New Axis(True) With {.ParentElement = Me}
-            Position = New ElementPosition With {.ParentElement = Me}
-            InnerPlotPosition = New ElementPosition With {.ParentElement = Me}
-            CursorX = New ChartCursor With {.ParentElement = Me}
-            CursorY = New ChartCursor With {.ParentElement = Me}
-        End Sub
-
-        Public ReadOnly Property AxisX() As Axis
-        ''' <summary>The top axis; no series of this program is plotted on it, so it is not drawn.</summary>
-        Public ReadOnly Property AxisX2() As Axis
-        Public ReadOnly Property AxisY() As Axis
-        ''' <summary>The right-hand axis, drawn when an enabled series has YAxisType Secondary.</summary>
-        Public ReadOnly Property AxisY2() As Axis
-        Public ReadOnly Property Position() As ElementPosition
-        Public ReadOnly Property InnerPlotPosition() As ElementPosition
-        Public ReadOnly Property CursorX() As ChartCursor
-        Public ReadOnly Property CursorY() As ChartCursor
 
         Public Property BackColor() As Color
             Get
@@ -927,19 +906,41 @@ Namespace Dundas.Charting.WinControl
         End Property
     End Class
 
+    Public Class ChartArea
+        Inherits FilledChartElement
+
+        Public Sub New()
+            AxisX = New Axis(False) With {.ParentElement = Me}
+            AxisX2 = New Axis(False) With {.ParentElement = Me}
+            AxisY = New Axis(True) With {.ParentElement = Me}
+            AxisY2 = New Axis(True) With {.ParentElement = Me}
+            Position = New ElementPosition With {.ParentElement = Me}
+            InnerPlotPosition = New ElementPosition With {.ParentElement = Me}
+            CursorX = New ChartCursor With {.ParentElement = Me}
+            CursorY = New ChartCursor With {.ParentElement = Me}
+        End Sub
+
+        Public ReadOnly Property AxisX() As Axis
+        ''' <summary>The top axis; no series of this program is plotted on it, so it is not drawn.</summary>
+        Public ReadOnly Property AxisX2() As Axis
+        Public ReadOnly Property AxisY() As Axis
+        ''' <summary>The right-hand axis, drawn when an enabled series has YAxisType Secondary.</summary>
+        Public ReadOnly Property AxisY2() As Axis
+        Public ReadOnly Property Position() As ElementPosition
+        Public ReadOnly Property InnerPlotPosition() As ElementPosition
+        Public ReadOnly Property CursorX() As ChartCursor
+        Public ReadOnly Property CursorY() As ChartCursor
+    End Class
+
     ''' <summary>Lists the enabled series that have ShowInLegend, each with its line and marker.</summary>
     Public Class Legend
-        Inherits NamedChartElement
+        Inherits FilledChartElement
 
         Private _alignment As StringAlignment = StringAlignment.Near
         Private _docking As LegendDocking = LegendDocking.Right
         Private _legendStyle As LegendStyle = LegendStyle.Table
         Private _insideChartArea As String = ""
         Private _font As Font = New Font("Microsoft Sans Serif", 8.0F)
-        Private _backColor As Color = Color.Transparent
-        Private _backGradientEndColor As Color = Color.Empty
-        Private _backGradientType As GradientType = GradientType.None
-        Private _shadowOffset As Integer
         Private _borderColor As Color = Color.Black
         Private _borderWidth As Integer = 1
         Private _borderStyle As ChartDashStyle = ChartDashStyle.NotSet
@@ -998,42 +999,6 @@ Namespace Dundas.Charting.WinControl
             End Get
             Set(ByVal value As Font)
                 _font = value : Changed()
-            End Set
-        End Property
-
-        Public Property BackColor() As Color
-            Get
-                Return _backColor
-            End Get
-            Set(ByVal value As Color)
-                _backColor = value : Changed()
-            End Set
-        End Property
-
-        Public Property BackGradientEndColor() As Color
-            Get
-                Return _backGradientEndColor
-            End Get
-            Set(ByVal value As Color)
-                _backGradientEndColor = value : Changed()
-            End Set
-        End Property
-
-        Public Property BackGradientType() As GradientType
-            Get
-                Return _backGradientType
-            End Get
-            Set(ByVal value As GradientType)
-                _backGradientType = value : Changed()
-            End Set
-        End Property
-
-        Public Property ShadowOffset() As Integer
-            Get
-                Return _shadowOffset
-            End Get
-            Set(ByVal value As Integer)
-                _shadowOffset = value : Changed()
             End Set
         End Property
 
