@@ -130,6 +130,25 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub MarkerSizeEnteredIsSavedAndAppliedToBothCharts()
+        Dim form As UKFields.frmMain = Main()
+        Dim original As String = UKFields.My.MySettings.Default.MarkerSize
+        Dim sizes As Integer() = Nothing, saved As String = ""
+        Try
+            ChooseField("Ashcombe")
+            Answering(Sub() form.ctmnuMarkerSize.PerformClick(), "11")
+            OnUi(Sub()
+                     sizes = {form.chartTime.Series("Oil Rate").MarkerSize, form.chartCumulative.Series("Oil Rate").MarkerSize}
+                     saved = UKFields.My.MySettings.Default.MarkerSize
+                 End Sub)
+        Finally
+            Answering(Sub() form.ctmnuMarkerSize.PerformClick(), original)
+        End Try
+        Assert.Equal({11, 11}, sizes)
+        Assert.Equal("11", saved)
+    End Sub
+
+    <Fact>
     Public Sub CopyChartCopiesTheChartWithoutError()
         ChooseField("Ashcombe")
         ' Mono's X11 clipboard gives no image back in-process, so only the outcome message is read.

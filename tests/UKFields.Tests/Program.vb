@@ -79,9 +79,10 @@ Friend Module Program
 
     ''' <summary>
     ''' Runs the action on the UI thread and answers each dialog it opens with OK, as a user
-    ''' would; the texts of the dialogs are returned. A file dialog is given fileName and saved.
+    ''' would; the texts of the dialogs are returned. Given an entry, a file dialog is given it as
+    ''' its file name and saved, and a prompt (InputBox) has it typed in.
     ''' </summary>
-    Function Answering(ByVal action As Action, Optional ByVal fileName As String = Nothing) As List(Of String)
+    Function Answering(ByVal action As Action, Optional ByVal entry As String = Nothing) As List(Of String)
         Dim said As New List(Of String)
         OnUi(Sub()
                  Dim answer As New System.Windows.Forms.Timer With {.Interval = 200}
@@ -90,11 +91,13 @@ Friend Module Program
                                                  If f.Modal Then
                                                      said.Add(String.Join(" ", AllText(f)))
                                                      Dim save As Button = AllControls(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
-                                                     If fileName IsNot Nothing AndAlso save IsNot Nothing Then
+                                                     Dim prompt As TextBox = AllControls(f).OfType(Of TextBox).FirstOrDefault()
+                                                     If entry IsNot Nothing AndAlso save IsNot Nothing Then
                                                          ' A file dialog: the name goes into its editable name box, then Save.
-                                                         AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                                                         AllControls(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = entry
                                                          save.PerformClick()
                                                      Else
+                                                         If entry IsNot Nothing AndAlso prompt IsNot Nothing Then prompt.Text = entry
                                                          f.DialogResult = DialogResult.OK
                                                      End If
                                                  End If
