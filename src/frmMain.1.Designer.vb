@@ -665,8 +665,8 @@ Partial Class frmMain
         'udLate
         '
         Me.udLate.Location = New System.Drawing.Point(112, 47)
-        Me.udLate.Maximum = New Decimal(New Integer() {20, 0, 0, 0})
-        Me.udLate.Minimum = New Decimal(New Integer() {20, 0, 0, -2147483648})
+        Me.udLate.Maximum = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.udLate.Minimum = New Decimal(New Integer() {100, 0, 0, -2147483648})
         Me.udLate.Name = "udLate"
         Me.udLate.Size = New System.Drawing.Size(85, 20)
         Me.udLate.TabIndex = 1
@@ -687,8 +687,8 @@ Partial Class frmMain
         'udEarly
         '
         Me.udEarly.Location = New System.Drawing.Point(112, 22)
-        Me.udEarly.Maximum = New Decimal(New Integer() {20, 0, 0, 0})
-        Me.udEarly.Minimum = New Decimal(New Integer() {20, 0, 0, -2147483648})
+        Me.udEarly.Maximum = New Decimal(New Integer() {100, 0, 0, 0})
+        Me.udEarly.Minimum = New Decimal(New Integer() {100, 0, 0, -2147483648})
         Me.udEarly.Name = "udEarly"
         Me.udEarly.Size = New System.Drawing.Size(85, 20)
         Me.udEarly.TabIndex = 0

@@ -163,7 +163,7 @@ Partial Public Class frmMain
             For I = 1 To NB
                 cboRoot.Items.Add("Root " & I)
             Next I
-            cboRoot.SelectedIndex = 0
+            cboRoot.SelectedIndex = If(NB > 1, 1, 0)
             lblRoot.Enabled = True
             cboRoot.Enabled = True
 

@@ -245,7 +245,7 @@ Partial Public Class frmMain
                             WINJVol(ii) = WINJVol(ii) + CDbl(qDataRow(iii - 1).Item("InjectedWaterVolumem3")) * 6.2898104115282
                         End If
                         If Not IsDBNull(qDataRow(iii - 1).Item("InjectedGasVolumem3")) Then
-                            GINJVol(ii) = GINJVol(ii) + CDbl(qDataRow(iii - 1).Item("InjectedGasVolumem3")) * 6.2898104115282
+                            GINJVol(ii) = GINJVol(ii) + CDbl(qDataRow(iii - 1).Item("InjectedGasVolumem3")) * 35.3146667214886
                         End If
                     ElseIf UKFieldsUnits = 1 Then
                         If Not IsDBNull(qDataRow(iii - 1).Item("OilVolumem3")) Then

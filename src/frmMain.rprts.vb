@@ -251,9 +251,7 @@ Partial Public Class frmMain
 
                     .Series.Add("Cumulative Voidage Replacement")
                     With .Series("Cumulative Voidage Replacement")
-                        ' This is the only series here created with a Date x value type, although
-                        ' its points are added with cumulative oil as x.
-                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Double
                         .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
                         .Type = Dundas.Charting.WinControl.SeriesChartType.Line

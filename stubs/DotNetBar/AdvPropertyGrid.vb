@@ -1,8 +1,7 @@
 ' Stand-in for DevComponents DotNetBar (DevComponents.DotNetBar): a small working replacement written
 ' for UKFields from its callers. AdvPropertyGrid hands on to a Windows Forms PropertyGrid filling it,
 ' which lists SelectedObject's properties under their Category with their DisplayName, offers a
-' TypeConverter's standard values in a drop-down and writes edits back through the setters. With
-' HelpType HelpHidden the Description shows as a tooltip instead of in a help panel.
+' TypeConverter's standard values in a drop-down and writes edits back through the setters.
 Imports System.ComponentModel
 
 Namespace DevComponents.DotNetBar
@@ -12,14 +11,12 @@ Namespace DevComponents.DotNetBar
         Implements ISupportInitialize
 
         Private ReadOnly _grid As New PropertyGrid
-        Private ReadOnly _tip As New ToolTip
         Private _helpType As ePropertyGridHelpType = ePropertyGridHelpType.Panel
 
         Public Sub New()
             _grid.Dock = DockStyle.Fill
             _grid.PropertySort = System.Windows.Forms.PropertySort.Categorized
             Controls.Add(_grid)
-            AddHandler _grid.SelectedGridItemChanged, AddressOf GridItemChanged
         End Sub
 
         Public Property SelectedObject() As Object
@@ -79,16 +76,6 @@ Namespace DevComponents.DotNetBar
 
         ''' <summary>A search box above the grid; the grid this hands on to has none, so none shows.</summary>
         Public Property SearchBoxVisible() As Boolean
-
-        ''' <summary>With the help panel hidden, the chosen property's Description pops up under the pointer for a few seconds.</summary>
-        Private Sub GridItemChanged(ByVal sender As Object, ByVal e As SelectedGridItemChangedEventArgs)
-            If _helpType <> ePropertyGridHelpType.HelpHidden OrElse Not IsHandleCreated OrElse Not Visible Then Return
-            If e.NewSelection Is Nothing OrElse e.NewSelection.PropertyDescriptor Is Nothing Then Return
-            Dim text As String = e.NewSelection.PropertyDescriptor.Description
-            If String.IsNullOrEmpty(text) Then Return
-            Dim below As Point = PointToClient(Cursor.Position)
-            _tip.Show(text, Me, New Point(8, Math.Max(0, below.Y) + 20), 4000)
-        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

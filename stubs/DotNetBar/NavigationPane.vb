@@ -57,7 +57,7 @@ Namespace DevComponents.DotNetBar
         Private _checked As Boolean
 
         Public ReadOnly Property SubItems() As New SubItemsCollection
-        ''' <summary>Open the SubItems when the button is clicked.</summary>
+        ''' <summary>Only holds the value the designer sets.</summary>
         Public Property AutoExpandOnClick() As Boolean
         ''' <summary>Index in the container's Images; -1 for none.</summary>
         Public Property ImageIndex() As Integer = -1

@@ -22,24 +22,9 @@ Namespace DevComponents.DotNetBar
             OnItemsChanged()
         End Sub
 
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
-            SetOwner(Me(index), False)
-            MyBase.SetItem(index, item)
-            SetOwner(item, True)
-            OnItemsChanged()
-        End Sub
-
         Protected Overrides Sub RemoveItem(ByVal index As Integer)
             SetOwner(Me(index), False)
             MyBase.RemoveItem(index)
-            OnItemsChanged()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each item As T In Me
-                SetOwner(item, False)
-            Next
-            MyBase.ClearItems()
             OnItemsChanged()
         End Sub
     End Class

@@ -16,7 +16,7 @@ Namespace DevComponents.DotNetBar
 
         Public ReadOnly Property Style() As New ElementStyle
 
-        ''' <summary>Which colour table the scheme parts come from (see StyleManager).</summary>
+        ''' <summary>Only holds the value the designer sets.</summary>
         Public Property ColorSchemeStyle() As eDotNetBarStyle = eDotNetBarStyle.Office2007
 
         ''' <summary>Colour painted where Style gives no background.</summary>

@@ -691,12 +691,6 @@ Namespace Dundas.Charting.WinControl
             For k As Integer = 0 To n - 1
                 If Single.IsNaN(pixels(k).X) Then Continue For
                 If marker <> MarkerStyle.None Then DrawMarker(g, marker, pixels(k), size, lineColor)
-                If s.Points(k).ShowLabelAsValue Then
-                    Dim text As String = yAxis.FormatLabel(s.Points(k).YValues(0))
-                    Using brush As New SolidBrush(Color.Black)
-                        g.DrawString(text, Font, brush, pixels(k).X + size / 2 + 2, pixels(k).Y - size / 2 - Font.GetHeight(g))
-                    End Using
-                End If
             Next
 
             _seriesLayouts.Add(New SeriesLayout With {.Series = s, .Layout = al, .Pixels = pixels,

@@ -195,23 +195,9 @@ Namespace Dundas.Charting.WinControl
             Owner.ElementChanged()
         End Sub
 
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As T)
-            MyBase.SetItem(index, item)
-            item.OwnerChart = Owner
-            Owner.ElementChanged()
-        End Sub
-
         Protected Overrides Sub RemoveItem(ByVal index As Integer)
             MyBase.Item(index).OwnerChart = Nothing
             MyBase.RemoveItem(index)
-            Owner.ElementChanged()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each item As T In Me
-                item.OwnerChart = Nothing
-            Next
-            MyBase.ClearItems()
             Owner.ElementChanged()
         End Sub
     End Class
@@ -1123,12 +1109,6 @@ Namespace Dundas.Charting.WinControl
 
         Protected Overrides Sub RemoveItem(ByVal index As Integer)
             MyBase.RemoveItem(index)
-            _series.Changed()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            MyBase.ClearItems()
-            HasDateX = False
             _series.Changed()
         End Sub
     End Class

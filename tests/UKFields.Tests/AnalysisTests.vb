@@ -118,6 +118,43 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub HyperbolicFitSelectsAndSavesTheRootItShows()
+        Dim ini As String = IO.Path.Combine(Application.StartupPath, "UKFields.ini")
+        Dim original As String = IO.File.ReadAllText(ini)
+        Try
+            ChooseField("Brindlewood North")
+            OnUi(Sub() Field(Main(), "cboChartTime").SelectedIndex = 0)
+            PickTwo("chartTime", "cmnuSelectPoints", "Oil Rate", 0.3, 0.7)
+            OnUi(Sub()
+                     Field(Main(), "rdoDecline3").Checked = True
+                     Run(Main(), "btnCalcDecRate_Click", Nothing, EventArgs.Empty)
+                     Field(Main(), "txtDeclQa").Text = "40"
+                     Run(Main(), "btnSaveTimeForecast_Click", Nothing, EventArgs.Empty)
+                 End Sub)
+            Assert.True(Field(Main(), "cboRoot").Items.Count > 1)
+            Assert.Equal("Root 2", Txt("cboRoot"))
+            Dim saved As String = New UKFields.INIHandler.INI(ini).Read("Brindlewood North", "nValueOil", "")
+            Assert.Equal(Txt("txtDecln"), Format(CDbl(saved), "0.000000"))
+        Finally
+            IO.File.WriteAllText(ini, original)
+            OnUi(Sub() Field(Main(), "rdoDecline1").Checked = True)
+            ChooseField("Brindlewood North")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CurvatureEntryBeyondTwentyGetsTheProgramsOwnMessage()
+        ChooseField("Ashcombe")
+        Dim said As List(Of String) = Answering(Sub()
+                                                    Dim early As NumericUpDown = Field(Main(), "udEarly")
+                                                    early.Text = "25"
+                                                    Dim entered As Decimal = early.Value
+                                                End Sub)
+        Assert.Contains(said, Function(t) t.Contains("Input value cannot exceed 20"))
+        OnUi(Sub() Field(Main(), "udEarly").Value = 0)
+    End Sub
+
+    <Fact>
     Public Sub SavedForecastsAreRestoredWhenTheFieldIsSelectedAgain()
         Dim ini As String = IO.Path.Combine(Application.StartupPath, "UKFields.ini")
         Dim original As String = IO.File.ReadAllText(ini)

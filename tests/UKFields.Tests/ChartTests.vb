@@ -55,6 +55,25 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub CumulativeVoidageOnTheCumulativeChartDraws()
+        ChooseField("Ashcombe")
+        OnUi(Sub()
+                 Dim f As UKFields.frmMain = Main()
+                 Dim chart As Chart = Field(f, "chartCumulative")
+                 Dim saved As Object = Settings()("chartCumDisplayY2")
+                 Try
+                     Field(f, "cmnu2SetY2AxisVoidageCum").PerformClick()
+                     Using picture As New Bitmap(chart.Width, chart.Height)
+                         chart.DrawToBitmap(picture, New Rectangle(Point.Empty, chart.Size))
+                     End Using
+                 Finally
+                     Field(f, "cmnu2SetY2AxisNone").PerformClick()
+                     Settings()("chartCumDisplayY2") = saved
+                 End Try
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CumulativeChartDrawsEachPlotAgainstCumulativeProduction()
         Dim names() As String = {"Oil Rate", "Gas Rate", "Oilcut1", "Watercut1", "WOR1", "Watercut2"}
         Dim expected(5) As List(Of Double())

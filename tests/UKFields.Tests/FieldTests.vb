@@ -62,6 +62,20 @@ Public Class FieldTests
     End Sub
 
     <Fact>
+    Public Sub InjectedGasIsShownInMcfLikeTheProducedGas()
+        Dim form As UKFields.frmMain = Main()
+        Dim caption As String = "", volume As String = ""
+        OnUi(Sub()
+                 ChooseField("Dunmere")
+                 caption = form.gridImport(0, 12)
+                 volume = form.gridImport(1, 12)
+             End Sub)
+        ' Oct-1996: 7,063.35 km³ injected, a third of the 20,181 km³ produced.
+        Assert.Equal("GI Volume" & vbCrLf & "[Mcf]", caption)
+        Assert.Equal(Format(7063.35 * Mcf, "#,##0.0"), volume)
+    End Sub
+
+    <Fact>
     Public Sub CopyFieldTablePutsTheMonthlyTableOnTheClipboard()
         Dim form As UKFields.frmMain = Main()
         OnUi(Sub() ChooseField("Dunmere"))

@@ -93,6 +93,17 @@ Public Class AboutTests
     End Sub
 
     <Fact>
+    Public Sub F1KeyReportsTheMissingHelpFile()
+        Dim form As UKFields.frmMain = Main()
+        ' The key goes to the fields tree, as when the window has focus, and passes up to the form.
+        Dim said As List(Of String) = Answering(Sub()
+                                                    Dim tree As TreeView = Field(form, "FieldView")
+                                                    tree.PreProcessMessage(Message.Create(tree.Handle, &H100, New IntPtr(Keys.F1), IntPtr.Zero))
+                                                End Sub)
+        Assert.Contains("Error loading help file UKfieldshelp.chm", Assert.Single(said))
+    End Sub
+
+    <Fact>
     Public Sub AboutBoxLinkOpensTheLicenceAgreementWithItsText()
         Dim about As UKFields.frmAbout = Nothing
         OnUi(Sub()
