@@ -223,7 +223,7 @@ Partial Public Class frmMain
             DecTypeOil = mySaveFile.Read(Me.txtFieldName.Text, "DecTypeOil", "Exponential")
             DecRootOil = CInt(mySaveFile.Read(Me.txtFieldName.Text, "DecRootOil", "-1"))
             PredQpiOil = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredQpiOil", "-1"))
-            PredQaOil = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredQaOil", ""))
+            PredQaOil = Val(mySaveFile.Read(Me.txtFieldName.Text, "PredQaOil", ""))
             nValueOil = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "nValueOil", ""))
             DValueOil = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "DValueOil", ""))
 
@@ -280,7 +280,7 @@ Partial Public Class frmMain
             DecTypeGas = mySaveFile.Read(Me.txtFieldName.Text, "DecTypeGas", "Exponential")
             DecRootGas = CInt(mySaveFile.Read(Me.txtFieldName.Text, "DecRootGas", "-1"))
             PredQpiGas = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredQpiGas", "-1"))
-            PredQaGas = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredQaGas", ""))
+            PredQaGas = Val(mySaveFile.Read(Me.txtFieldName.Text, "PredQaGas", ""))
             nValueGas = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "nValueGas", ""))
             DValueGas = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "DValueGas", ""))
 

@@ -143,6 +143,28 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Public Sub FitSavedWithoutAnAbandonmentRateIsReadBackBlank()
+        Dim ini As String = IO.Path.Combine(Application.StartupPath, "UKFields.ini")
+        Dim original As String = IO.File.ReadAllText(ini)
+        Try
+            ChooseField("Ashcombe")
+            OnUi(Sub() Field(Main(), "cboChartTime").SelectedIndex = 0)
+            PickTwo("chartTime", "cmnuSelectPoints", "Oil Rate", 0.3, 0.7)
+            OnUi(Sub()
+                     Field(Main(), "rdoDecline1").Checked = True
+                     Run(Main(), "btnCalcDecRate_Click", Nothing, EventArgs.Empty)
+                     Field(Main(), "txtDeclQa").Text = ""
+                     Run(Main(), "btnSaveTimeForecast_Click", Nothing, EventArgs.Empty)
+                 End Sub)
+            Assert.Equal("", Txt("txtPFinalRateOil"))
+            Assert.NotEqual("", Txt("txtPaValueOil"))
+        Finally
+            IO.File.WriteAllText(ini, original)
+            ChooseField("Ashcombe")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CurvatureEntryBeyondTwentyGetsTheProgramsOwnMessage()
         ChooseField("Ashcombe")
         Dim said As List(Of String) = Answering(Sub()
