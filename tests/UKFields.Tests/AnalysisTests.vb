@@ -117,51 +117,49 @@ Public Class AnalysisTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub HyperbolicFitSelectsAndSavesTheRootItShows()
+    ''' <summary>
+    ''' Picks two oil rates of the field's time chart, fits the decline of the button named and saves
+    ''' it with that abandonment rate, then runs the check with the INI file's path; the file is put back.
+    ''' </summary>
+    Private Shared Sub SaveOilFit(ByVal name As String, ByVal decline As String, ByVal abandonment As String, ByVal check As Action(Of String))
         Dim ini As String = IO.Path.Combine(Application.StartupPath, "UKFields.ini")
         Dim original As String = IO.File.ReadAllText(ini)
         Try
-            ChooseField("Brindlewood North")
+            ChooseField(name)
             OnUi(Sub() Field(Main(), "cboChartTime").SelectedIndex = 0)
             PickTwo("chartTime", "cmnuSelectPoints", "Oil Rate", 0.3, 0.7)
             OnUi(Sub()
-                     Field(Main(), "rdoDecline3").Checked = True
+                     Field(Main(), decline).Checked = True
                      Run(Main(), "btnCalcDecRate_Click", Nothing, EventArgs.Empty)
-                     Field(Main(), "txtDeclQa").Text = "40"
+                     Field(Main(), "txtDeclQa").Text = abandonment
                      Run(Main(), "btnSaveTimeForecast_Click", Nothing, EventArgs.Empty)
                  End Sub)
-            Assert.True(Field(Main(), "cboRoot").Items.Count > 1)
-            Assert.Equal("Root 2", Txt("cboRoot"))
-            Dim saved As String = New UKFields.INIHandler.INI(ini).Read("Brindlewood North", "nValueOil", "")
-            Assert.Equal(Txt("txtDecln"), Format(CDbl(saved), "0.000000"))
+            check(ini)
         Finally
             IO.File.WriteAllText(ini, original)
             OnUi(Sub() Field(Main(), "rdoDecline1").Checked = True)
-            ChooseField("Brindlewood North")
+            ChooseField(name)
         End Try
     End Sub
 
     <Fact>
+    Public Sub HyperbolicFitSelectsAndSavesTheRootItShows()
+        SaveOilFit("Brindlewood North", "rdoDecline3", "40",
+                   Sub(ini)
+                       Assert.True(Field(Main(), "cboRoot").Items.Count > 1)
+                       Assert.Equal("Root 2", Txt("cboRoot"))
+                       Dim saved As String = New UKFields.INIHandler.INI(ini).Read("Brindlewood North", "nValueOil", "")
+                       Assert.Equal(Txt("txtDecln"), Format(CDbl(saved), "0.000000"))
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub FitSavedWithoutAnAbandonmentRateIsReadBackBlank()
-        Dim ini As String = IO.Path.Combine(Application.StartupPath, "UKFields.ini")
-        Dim original As String = IO.File.ReadAllText(ini)
-        Try
-            ChooseField("Ashcombe")
-            OnUi(Sub() Field(Main(), "cboChartTime").SelectedIndex = 0)
-            PickTwo("chartTime", "cmnuSelectPoints", "Oil Rate", 0.3, 0.7)
-            OnUi(Sub()
-                     Field(Main(), "rdoDecline1").Checked = True
-                     Run(Main(), "btnCalcDecRate_Click", Nothing, EventArgs.Empty)
-                     Field(Main(), "txtDeclQa").Text = ""
-                     Run(Main(), "btnSaveTimeForecast_Click", Nothing, EventArgs.Empty)
-                 End Sub)
-            Assert.Equal("", Txt("txtPFinalRateOil"))
-            Assert.NotEqual("", Txt("txtPaValueOil"))
-        Finally
-            IO.File.WriteAllText(ini, original)
-            ChooseField("Ashcombe")
-        End Try
+        SaveOilFit("Ashcombe", "rdoDecline1", "",
+                   Sub(ini)
+                       Assert.Equal("", Txt("txtPFinalRateOil"))
+                       Assert.NotEqual("", Txt("txtPaValueOil"))
+                   End Sub)
     End Sub
 
     <Fact>
