@@ -168,6 +168,7 @@ Public Class AnalysisTests
         Dim said As List(Of String) = Answering(Sub()
                                                     Dim early As NumericUpDown = Field(Main(), "udEarly")
                                                     early.Text = "25"
+                                                    ' Reading Value takes in the typed text, as leaving the box does.
                                                     Dim entered As Decimal = early.Value
                                                 End Sub)
         Assert.Contains(said, Function(t) t.Contains("Input value cannot exceed 20"))
