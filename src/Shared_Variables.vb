@@ -100,7 +100,7 @@ Module Shared_Variables
     Public Const miles2tofeet2 As Decimal = acrestofeet2 * 640
     Public Const metre3tobbl As Decimal = 6.2898104115282
     Public Const bbltometre3 As Decimal = 1 / metre3tobbl
-    Public Const metre3tofeet3 As Decimal = 1 / 3.5314667E-2
+    Public Const metre3tofeet3 As Decimal = 1 / 2.8316847E-2
     Public Const feet3tometre3 As Decimal = 1 / metre3tofeet3
     ''' <summary>
     ''' About 35.3147 / 6.2898, which is 5.6146 cubic feet per barrel.

@@ -50,7 +50,7 @@ Partial Public Class frmMain
              & vbTab & gridImport(0, 23).Replace(Chr(13) & Chr(10), " ") _
              & vbTab & gridImport(0, 24).Replace(Chr(13) & Chr(10), " ") _
              & vbTab & gridImport(0, 25).Replace(Chr(13) & Chr(10), " ") _
-             & vbTab & gridImport(0, 26).Replace(Chr(13) & Chr(10), " ") & Chr(13) & Chr(10)
+             & vbTab & gridImport(0, 26).Replace(Chr(13) & Chr(10), " ")
 
             'get the data
             strGrid = strGrid.Replace(Chr(13) & Chr(10), " ") + Chr(13) & Chr(10)

@@ -108,7 +108,7 @@ Partial Public Class frmMain
                 ' The interpolated step is accepted only when 2p is under this bound; otherwise it
                 ' falls back to bisection.
                 DUM = 3 * XM * Q - Math.Abs(TOL1 * Q)
-                If DUM > Math.Abs(E * Q) Then DUM = E * Q
+                If DUM > Math.Abs(E * Q) Then DUM = Math.Abs(E * Q)
                 If 2 * p < DUM Then
                     E = D
                     D = p / Q
@@ -136,7 +136,7 @@ Partial Public Class frmMain
         MsgBox("Exceeded Maximum Iterations")
         ZBRENT = B
     End Function
-    Private Sub LMFit(ByVal Method As String, ByVal FitTolerance As Double, ByVal NIters As Integer, ByRef SumSq As Double, ByRef Message As String)
+    Private Sub LMFit(ByVal Method As String, ByVal FitTolerance As Double, ByRef NIters As Integer, ByRef SumSq As Double, ByRef Message As String)
         'Uses Levenberg-Marquardt algorithm to fit data to the five co-oficients
         'Uses derivatives instead of numerical approximations
         Dim Alpha(NTerms, NTerms) As Double

@@ -42,7 +42,8 @@ Partial Public Class frmMain
 			tmp1 = A1 * 0.0000001
 			' The step is relative to the parameter's size. For A1 = 2.0, tmp1 = 2e-7, so the
 			' model is evaluated at 1.9999998 and 2.0000002, and the gradient is the difference
-			' divided by 4e-7.
+			' divided by 4e-7. A parameter of 0 is bumped by 1e-7 itself.
+			If tmp1 = 0 Then tmp1 = 0.0000001
 			A(i) = A1 - tmp1
 
 			'then calculate the DataEstimate reading
@@ -65,6 +66,8 @@ Partial Public Class frmMain
 		'cope with anomalous result:
 		'put some known safe values in the return vars and return
 L1:
+		' A jump from inside the loop puts back the parameter it had bumped.
+		If i > 0 Then A(i) = A1
 		' Rnd() returns a value in [0, 1), so the fallback Y always lies in [10000, 10100). That
 		' is well above the 1e6 check only after scaling, so a caller sees a large but finite
 		' value.
@@ -104,21 +107,20 @@ L1:
 
 #Region " ******* Chart Time Control Menu *******"
 	''' <summary>
-	''' This one handler serves both the Linear and Log items. It toggles based only on whether
-	''' Linear is checked, not on which item raised the click. As a result, clicking Log while Log
-	''' is already checked switches the axis back to linear.
+	''' This one handler serves both the Linear and Log items, and sets the scale of the item that
+	''' raised the click, so clicking the item already checked keeps its scale.
 	''' </summary>
 	Private Sub cmnuYAxisLinear_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmnuYAxisLinear.Click, cmnuYAxisLog.Click
 		Try
 
-			If Not cmnuYAxisLinear.Checked Then
+			If sender Is cmnuYAxisLinear Then
 				cmnuYAxisLinear.Checked = True
 				cmnuYAxisLog.Checked = False
 				My.Settings.chartTimeYAxisUnits = "Linear"
 				With chartTime
 					.ChartAreas("Default").AxisY.Logarithmic = False
 				End With
-			ElseIf cmnuYAxisLinear.Checked Then
+			ElseIf sender Is cmnuYAxisLog Then
 				cmnuYAxisLinear.Checked = False
 				cmnuYAxisLog.Checked = True
 				My.Settings.chartTimeYAxisUnits = "Logarithmic"
@@ -138,7 +140,7 @@ L1:
 		Try
 
 			' While cumulative voidage is the secondary quantity, the Y2 axis is always forced to
-			' linear and the toggle below is skipped, whichever item was clicked.
+			' linear and the choice below is skipped, whichever item was clicked.
 			If DispVoidage Then
 				cmnuY2AxisLinear.Checked = True
 				cmnuY2AxisLog.Checked = False
@@ -147,14 +149,14 @@ L1:
 				Exit Sub
 			End If
 
-			If Not cmnuY2AxisLinear.Checked Then
+			If sender Is cmnuY2AxisLinear Then
 				cmnuY2AxisLinear.Checked = True
 				cmnuY2AxisLog.Checked = False
 				My.Settings.chartTimeY2AxisUnits = "Linear"
 				With chartTime
 					.ChartAreas("Default").AxisY2.Logarithmic = False
 				End With
-			ElseIf cmnuY2AxisLinear.Checked Then
+			ElseIf sender Is cmnuY2AxisLog Then
 				cmnuY2AxisLinear.Checked = False
 				cmnuY2AxisLog.Checked = True
 				My.Settings.chartTimeY2AxisUnits = "Logarithmic"
@@ -482,17 +484,17 @@ L1:
 				.Filter = "PNG (Portable Network Graphics) file (*.png)|*.png|Bitmap file (*.bmp)|*.bmp|JPEG file (*.jpg)|*.jpg"
 				.FileName = ""
 				If .ShowDialog = Windows.Forms.DialogResult.OK Then
-					' The extension match is case-sensitive, and only the three listed endings are
-					' written.
-					If .FileName.EndsWith("png") Then
+					' The extension match ignores case. Any ending other than bmp, jpg or jpeg is
+					' written as PNG, so every OK from the dialog writes the file.
+					If .FileName.ToLower.EndsWith("png") Then
 						ChartName.SaveAsImage(.FileName, Dundas.Charting.WinControl.ChartImageFormat.Png)
-					ElseIf .FileName.EndsWith("bmp") Then
+					ElseIf .FileName.ToLower.EndsWith("bmp") Then
 						ChartName.SaveAsImage(.FileName, Dundas.Charting.WinControl.ChartImageFormat.Bmp)
-					ElseIf .FileName.EndsWith("jpg") Then
+					ElseIf .FileName.ToLower.EndsWith("jpg") Or .FileName.ToLower.EndsWith("jpeg") Then
 						ChartName.SaveAsImage(.FileName, Dundas.Charting.WinControl.ChartImageFormat.Jpeg)
+					Else
+						ChartName.SaveAsImage(.FileName, Dundas.Charting.WinControl.ChartImageFormat.Png)
 					End If
-					' This message is shown after any OK from the dialog, whether or not one of
-					' the branches above wrote the file.
 					MessageBox.Show("Active chart saved successfully", APP_NAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
 				End If
 				' Reached only when no exception occurs, so an error while saving leaves the chart
@@ -529,10 +531,10 @@ L1:
 					Using g As Graphics = Graphics.FromImage(bmp)
 						g.CopyFromScreen(Me.Location, Point.Empty, Me.Size)
 					End Using
-					' Any ending other than bmp or jpg is written as PNG.
+					' Any ending other than bmp, jpg or jpeg is written as PNG.
 					If .FileName.ToLower.EndsWith("bmp") Then
 						bmp.Save(.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
-					ElseIf .FileName.ToLower.EndsWith("jpg") Then
+					ElseIf .FileName.ToLower.EndsWith("jpg") Or .FileName.ToLower.EndsWith("jpeg") Then
 						bmp.Save(.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
 					Else
 						bmp.Save(.FileName, System.Drawing.Imaging.ImageFormat.Png)
@@ -552,7 +554,7 @@ L1:
 		Try
 
 			' On the cumulative chart, showing voidage forces the primary Y axis to linear and
-			' skips the toggle, whichever item was clicked.
+			' skips the choice, whichever item was clicked.
 			If Disp2Voidage Then
 				cmnu2YAxisLinear.Checked = True
 				cmnu2YAxisLog.Checked = False
@@ -562,14 +564,14 @@ L1:
 			End If
 
 
-			If Not cmnu2YAxisLinear.Checked Then
+			If sender Is cmnu2YAxisLinear Then
 				cmnu2YAxisLinear.Checked = True
 				cmnu2YAxisLog.Checked = False
 				My.Settings.chartCumYAxisUnits = "Linear"
 				With chartCumulative
 					.ChartAreas("Default").AxisY.Logarithmic = False
 				End With
-			ElseIf cmnu2YAxisLinear.Checked Then
+			ElseIf sender Is cmnu2YAxisLog Then
 				cmnu2YAxisLinear.Checked = False
 				cmnu2YAxisLog.Checked = True
 				My.Settings.chartCumYAxisUnits = "Logarithmic"
@@ -584,18 +586,18 @@ L1:
 	End Sub
 
 	''' <summary>
-	''' This handler uses the same toggle-on-Linear logic as the others but has no Try block, so an
+	''' This handler sets the scale of the clicked item as the others do but has no Try block, so an
 	''' error from the chart here is not caught.
 	''' </summary>
 	Private Sub cmnu2Y2AxisLinear_Click(ByVal sender As System.Object, ByVal e As C1.Win.C1Command.ClickEventArgs) Handles cmnu2Y2AxisLinear.Click, cmnu2Y2AxisLog.Click
-		If Not cmnu2Y2AxisLinear.Checked Then
+		If sender Is cmnu2Y2AxisLinear Then
 			cmnu2Y2AxisLinear.Checked = True
 			cmnu2Y2AxisLog.Checked = False
 			My.Settings.chartCumY2AxisUnits = "Linear"
 			With chartCumulative
 				.ChartAreas("Default").AxisY2.Logarithmic = False
 			End With
-		ElseIf cmnu2Y2AxisLinear.Checked Then
+		ElseIf sender Is cmnu2Y2AxisLog Then
 			cmnu2Y2AxisLinear.Checked = False
 			cmnu2Y2AxisLog.Checked = True
 			My.Settings.chartCumY2AxisUnits = "Logarithmic"

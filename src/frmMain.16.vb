@@ -207,7 +207,9 @@ Partial Public Class frmMain
 
         Dim hitTest As HitTestResult = chartTime.HitTest(e.X, e.Y)
         ' A point is recorded only when the combo index matches the plot, the matching flag is
-        ' set, and the click lands on a data point. Clicks anywhere else do nothing.
+        ' set, and the click lands on a data point. Clicks anywhere else do nothing, as do clicks
+        ' on a picked marker, whose index is not a month.
+        If hitTest.ChartElementType = ChartElementType.DataPoint AndAlso hitTest.Series.Name = "Decline Regression" Then Exit Sub
         If cboChartTime.SelectedIndex = 0 And SelectPoints1a And hitTest.ChartElementType = ChartElementType.DataPoint Then
             ' The counter is raised before storing, so the first click fills column 1 and the
             ' second fills column 2 of the selection arrays.
@@ -324,8 +326,9 @@ Partial Public Class frmMain
         End If
     End Sub
     ''' <summary>
-    ''' This tooltip has the same layout as the time chart tooltip. Unlike that one, it is given for
-    ''' a data point of any series on the cumulative chart.
+    ''' This tooltip has the same layout as the time chart tooltip. It is given for a data point of
+    ''' any series on the cumulative chart but the picked decline points and fitted line, whose
+    ''' points are not months.
     ''' </summary>
     Private Sub chartCumulative_GetToolTipText(ByVal sender As Object, ByVal e As Dundas.Charting.WinControl.ToolTipEventArgs) Handles chartCumulative.GetToolTipText
         ' Check selected chart element and set tooltip text
@@ -336,7 +339,7 @@ Partial Public Class frmMain
                 i = 1
 
                 Dim hitTest As HitTestResult = chartCumulative.HitTest(e.X, e.Y)
-                If hitTest.ChartElementType = ChartElementType.DataPoint Then
+                If hitTest.ChartElementType = ChartElementType.DataPoint AndAlso Not hitTest.Series.Name.StartsWith("Decline Regression") Then
                     Dim tempStr As String
                     tempStr = "Date : " & Format(CalcMonths(hitTest.PointIndex + 1), "MMM-yyyy") & vbCrLf
                     tempStr = tempStr & "Oil rate : " & Format(OilRate(hitTest.PointIndex + 1), "#,##0.0")
@@ -460,6 +463,8 @@ Partial Public Class frmMain
     Private Sub chartCumulative_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chartCumulative.MouseDown
         Dim i As Integer
         Dim hitTest As HitTestResult = chartCumulative.HitTest(e.X, e.Y)
+        ' A click on a picked marker records nothing: its index is not a month.
+        If hitTest.ChartElementType = ChartElementType.DataPoint AndAlso hitTest.Series.Name = "Decline Regression" Then Exit Sub
         If cboChartCumulative.SelectedIndex = 0 And SelectPoints2a And hitTest.ChartElementType = ChartElementType.DataPoint Then
             SelectNumberPoints2a = SelectNumberPoints2a + 1
             ' Y holds the plotted rate or ratio and X the cumulative volume, matching the X then Y

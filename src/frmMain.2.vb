@@ -177,16 +177,16 @@ Partial Public Class frmMain
         ' Define two DataColumn variables for the two tables to link.
         Dim parentColumn As DataColumn
         Dim childColumn As DataColumn
-        parentColumn = accessDataSet.Tables("tblFieldDetails").Columns("FieldName")
-        childColumn = accessDataSet.Tables("tblMonthlyData").Columns("FieldName")
+        parentColumn = accessDataSet.Tables("tblFieldDetails").Columns("FieldNameFull")
+        childColumn = accessDataSet.Tables("tblMonthlyOilGasWater").Columns("FieldNameFull")
 
         ' Create the DataRelation.
         Dim FieldName2FieldName As DataRelation
-        ' Adding the relation to the DataSet also adds a unique constraint on the parent FieldName
-        ' and a foreign key on the child, so duplicate parent names or child names without a
-        ' parent make the Add fail.
+        ' Adding the relation to the DataSet also adds a unique constraint on the parent
+        ' FieldNameFull and a foreign key on the child, so duplicate parent names or child
+        ' names without a parent make the Add fail.
         FieldName2FieldName = New DataRelation("FieldName2FieldName", parentColumn, childColumn)
-        accessDataSet.Tables("tblMonthlyData").ParentRelations.Add(FieldName2FieldName)
+        accessDataSet.Tables("tblMonthlyOilGasWater").ParentRelations.Add(FieldName2FieldName)
     End Sub
 
     Private Sub ExitButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitButton.Click

@@ -163,13 +163,15 @@ Partial Public Class frmMain
             For I = 1 To NB
                 cboRoot.Items.Add("Root " & I)
             Next I
-            cboRoot.SelectedIndex = If(NB > 1, 1, 0)
+            ' Root 2 when there are several, Root 1 when there is one, and none when no root was
+            ' found; the values shown and drawn are those of the selected root.
+            cboRoot.SelectedIndex = If(NB > 1, 1, NB - 1)
             lblRoot.Enabled = True
             cboRoot.Enabled = True
 
-            If NB > 1 Then
-                txtDeclA.Text = Format(DValue(2), "0.000000") & "/day " & Format(DValue(2) * 365.25, "0.000000") & "/year"
-                txtDecln.Text = Format(nValue(2), "0.000000")
+            If NB > 0 Then
+                txtDeclA.Text = Format(DValue(cboRoot.SelectedIndex + 1), "0.000000") & "/day " & Format(DValue(cboRoot.SelectedIndex + 1) * 365.25, "0.000000") & "/year"
+                txtDecln.Text = Format(nValue(cboRoot.SelectedIndex + 1), "0.000000")
 
                 If cboChartTime.SelectedIndex = 0 Then
                     DaysT = DateDiff(DateInterval.Day, SelectT(1, 1), SelectT(1, 2)) / 99
@@ -185,10 +187,10 @@ Partial Public Class frmMain
                     fitTime(I) = DateAdd(DateInterval.Day, DaysT, fitTime(I - 1))
 
                     If cboChartTime.SelectedIndex = 0 Then
-                        fitRate(I) = SelectQ(1, 1) * (1 + (nValue(2) * Val(DValue(2)) * DateDiff(DateInterval.Day, fitTime(1), fitTime(I)))) ^ (-1 / nValue(2))
+                        fitRate(I) = SelectQ(1, 1) * (1 + (nValue(cboRoot.SelectedIndex + 1) * Val(DValue(cboRoot.SelectedIndex + 1)) * DateDiff(DateInterval.Day, fitTime(1), fitTime(I)))) ^ (-1 / nValue(cboRoot.SelectedIndex + 1))
 
                     ElseIf cboChartTime.SelectedIndex = 1 Then
-                        fitRate(I) = SelectQ(2, 1) * (1 + (nValue(2) * Val(DValue(2)) * DateDiff(DateInterval.Day, fitTime(1), fitTime(I)))) ^ (-1 / nValue(2))
+                        fitRate(I) = SelectQ(2, 1) * (1 + (nValue(cboRoot.SelectedIndex + 1) * Val(DValue(cboRoot.SelectedIndex + 1)) * DateDiff(DateInterval.Day, fitTime(1), fitTime(I)))) ^ (-1 / nValue(cboRoot.SelectedIndex + 1))
 
                     End If
                 Next

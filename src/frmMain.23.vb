@@ -141,9 +141,9 @@ Partial Public Class frmMain
             End If
           End If
 
-          ' The month's volume is the rate times the day gap plus one, so a 31-day gap at 100 per
-          ' day adds 3200. Every cumulative in this method is stepped the same way.
-          calc_OilCum(j) = calc_OilCum(j - 1) + calc_OilRate(j) * (DateDiff(DateInterval.Day, calc_OilMonth(j - 1), calc_OilMonth(j)) + 1)
+          ' The month's volume is the rate times the day gap, so a 31-day gap at 100 per day adds
+          ' 3100. Every cumulative in this method is stepped the same way.
+          calc_OilCum(j) = calc_OilCum(j - 1) + calc_OilRate(j) * DateDiff(DateInterval.Day, calc_OilMonth(j - 1), calc_OilMonth(j))
 
           ' cOilMonths is the last filled index. The time-based oilcut, watercut and WOR forecasts
           ' read the oil arrays from 1 to this value.
@@ -229,7 +229,7 @@ Partial Public Class frmMain
             End If
           End If
 
-          calc_GasCum(j) = calc_GasCum(j - 1) + calc_GasRate(j) * (DateDiff(DateInterval.Day, calc_GasMonth(j - 1), calc_GasMonth(j)) + 1)
+          calc_GasCum(j) = calc_GasCum(j - 1) + calc_GasRate(j) * DateDiff(DateInterval.Day, calc_GasMonth(j - 1), calc_GasMonth(j))
 
           cGasMonths = j
 
@@ -309,7 +309,7 @@ Partial Public Class frmMain
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
-                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * (DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j)) + 1)
+                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j))
 
                 ' Inverts the log line: with intercept 2 and gradient -0.00001, a trial rate of 10
                 ' gives (1 - 2) / -0.00001 = 100000. Log10 stays defined because the trial rate
@@ -341,7 +341,7 @@ Partial Public Class frmMain
 
               Do
 
-                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * (DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j)) + 1)
+                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j))
                 ' Same inversion for the straight line, rate = intercept + gradient × cumulative.
                 cumOGuess = (calc_cOilRate(j) - pOilIntercept) / pOilGrad  'Qo /Np
 
@@ -376,7 +376,7 @@ Partial Public Class frmMain
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
-                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * (DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j)) + 1)
+                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j))
 
                 cumOGuess = (Log10(calc_cOilRate(j)) - pOilIntercept) / pOilGrad  '= Qo  / Np
 
@@ -398,7 +398,7 @@ Partial Public Class frmMain
 
               Do
 
-                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * (DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j)) + 1)
+                calc_cOilCum(j) = calc_cOilCum(j - 1) + calc_cOilRate(j) * DateDiff(DateInterval.Day, calc_cOilMonth(j - 1), calc_cOilMonth(j))
                 cumOGuess = (calc_cOilRate(j) - pOilIntercept) / pOilGrad  'Qo /Np
 
                 If calc_cOilCum(j) - cumOGuess > 0 Then
@@ -489,7 +489,7 @@ Partial Public Class frmMain
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
-                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * (DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j)) + 1)
+                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j))
 
                 cumOGuess = (Log10(calc_cGasRate(j)) - pGasIntercept) / pGasGrad  '= Qo  / Np
 
@@ -511,7 +511,7 @@ Partial Public Class frmMain
 
               Do
 
-                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * (DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j)) + 1)
+                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j))
                 cumOGuess = (calc_cGasRate(j) - pGasIntercept) / pGasGrad  'Qo /Np
 
                 If calc_cGasCum(j) - cumOGuess > 0 Then
@@ -543,7 +543,7 @@ Partial Public Class frmMain
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
-                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * (DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j)) + 1)
+                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j))
 
                 cumOGuess = (Log10(calc_cGasRate(j)) - pGasIntercept) / pGasGrad  '= Qo  / Np
 
@@ -565,7 +565,7 @@ Partial Public Class frmMain
 
               Do
 
-                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * (DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j)) + 1)
+                calc_cGasCum(j) = calc_cGasCum(j - 1) + calc_cGasRate(j) * DateDiff(DateInterval.Day, calc_cGasMonth(j - 1), calc_cGasMonth(j))
                 cumOGuess = (calc_cGasRate(j) - pGasIntercept) / pGasGrad  'Qo /Np
 
                 If calc_cGasCum(j) - cumOGuess > 0 Then
@@ -614,11 +614,12 @@ Partial Public Class frmMain
         pOilcutIntercept = Val(txtPInterceptOilcut.Text)
         pOilcutFinalValue = Val(txtPFinalValueOilcut.Text)
 
-        ' Row 0 comes from the oil rate-against-time arrays in all three conversion modes, and row
-        ' 0 water comes from the last history month.
-        calc_cOilcutMonth(0) = calc_OilMonth(0)
-        calc_cOilcutOilRate(0) = calc_OilRate(0)
-        calc_cOilcutOilCum(0) = calc_OilCum(0)
+        ' Row 0 is the last history month in all three conversion modes. Its oil rate comes from
+        ' the oil rate-against-time forecast when that ran on this click, else from history, as
+        ' row 0 water does.
+        calc_cOilcutMonth(0) = CalcMonths(NumMonths)
+        calc_cOilcutOilRate(0) = If(CalcRateOil, calc_OilRate(0), OilRate(NumMonths))
+        calc_cOilcutOilCum(0) = OilCum(NumMonths)
 
         calc_cOilcutWaterRate(0) = WaterRate(NumMonths)
         calc_cOilcutWaterCum(0) = WaterCum(NumMonths)
@@ -670,7 +671,7 @@ Partial Public Class frmMain
             ' an error.
             pLastWPR = (1 - calc_cOilcut(j)) / (1 - (1 - calc_cOilcut(j)))
             calc_cOilcutWaterRate(j) = pLastWPR * calc_cOilcutOilRate(j)
-            calc_cOilcutWaterCum(j) = calc_cOilcutWaterCum(j - 1) + calc_cOilcutWaterRate(j) * (DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j)) + 1)
+            calc_cOilcutWaterCum(j) = calc_cOilcutWaterCum(j - 1) + calc_cOilcutWaterRate(j) * DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j))
 
             ccOilcutMonths = j
 
@@ -713,7 +714,7 @@ Partial Public Class frmMain
 
             pLastWPR = (1 - calc_cOilcut(j)) / (1 - (1 - calc_cOilcut(j)))
             calc_cOilcutWaterRate(j) = pLastWPR * calc_cOilcutOilRate(j)
-            calc_cOilcutWaterCum(j) = calc_cOilcutWaterCum(j - 1) + calc_cOilcutWaterRate(j) * (DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j)) + 1)
+            calc_cOilcutWaterCum(j) = calc_cOilcutWaterCum(j - 1) + calc_cOilcutWaterRate(j) * DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j))
 
             ccOilcutMonths = j
 
@@ -754,7 +755,7 @@ Partial Public Class frmMain
               ' The month's oil cumulative is taken once, at last month's rate, before the search.
               ' The search does not change it, so the oilcut is fixed for the month while only the
               ' oil rate is solved.
-              calc_cOilcutOilCum(j) = calc_cOilcutOilCum(j - 1) + calc_cOilcutOilRate(j) * (DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j)) + 1)
+              calc_cOilcutOilCum(j) = calc_cOilcutOilCum(j - 1) + calc_cOilcutOilRate(j) * DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j))
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
@@ -792,7 +793,7 @@ Partial Public Class frmMain
               calc_cOilcutOilRate(j) = calc_cOilcutOilRate(j - 1)
               i = 0
 
-              calc_cOilcutOilCum(j) = calc_cOilcutOilCum(j - 1) + calc_cOilcutOilRate(j) * (DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j)) + 1)
+              calc_cOilcutOilCum(j) = calc_cOilcutOilCum(j - 1) + calc_cOilcutOilRate(j) * DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j))
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
@@ -822,7 +823,7 @@ Partial Public Class frmMain
             End If
 
             ' The water cumulative is stepped once, after the search, from the solved water rate.
-            calc_cOilcutWaterCum(j) = calc_cOilcutWaterCum(j - 1) + calc_cOilcutWaterRate(j) * (DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j)) + 1)
+            calc_cOilcutWaterCum(j) = calc_cOilcutWaterCum(j - 1) + calc_cOilcutWaterRate(j) * DateDiff(DateInterval.Day, calc_cOilcutMonth(j - 1), calc_cOilcutMonth(j))
 
             ccOilcutMonths = j
 
@@ -855,9 +856,9 @@ Partial Public Class frmMain
         pWatercutIntercept = Val(txtPInterceptWatercut.Text)
         pWatercutFinalValue = Val(txtPFinalValueWatercut.Text)
 
-        calc_cWatercutMonth(0) = calc_OilMonth(0)
-        calc_cWatercutOilRate(0) = calc_OilRate(0)
-        calc_cWatercutOilCum(0) = calc_OilCum(0)
+        calc_cWatercutMonth(0) = CalcMonths(NumMonths)
+        calc_cWatercutOilRate(0) = If(CalcRateOil, calc_OilRate(0), OilRate(NumMonths))
+        calc_cWatercutOilCum(0) = OilCum(NumMonths)
 
         calc_cWatercutWaterRate(0) = WaterRate(NumMonths)
         calc_cWatercutWaterCum(0) = WaterCum(NumMonths)
@@ -904,7 +905,7 @@ Partial Public Class frmMain
             ' gives 3. A cut of 1 gives an infinite ratio.
             pLastOCUT = calc_cWatercut(j) / (1 - calc_cWatercut(j))
             calc_cWatercutWaterRate(j) = pLastOCUT * calc_cWatercutOilRate(j)
-            calc_cWatercutWaterCum(j) = calc_cWatercutWaterCum(j - 1) + calc_cWatercutWaterRate(j) * (DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j)) + 1)
+            calc_cWatercutWaterCum(j) = calc_cWatercutWaterCum(j - 1) + calc_cWatercutWaterRate(j) * DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j))
 
             ccWatercutMonths = j
 
@@ -946,7 +947,7 @@ Partial Public Class frmMain
 
             pLastOCUT = calc_cWatercut(j) / (1 - calc_cWatercut(j))
             calc_cWatercutWaterRate(j) = pLastOCUT * calc_cWatercutOilRate(j)
-            calc_cWatercutWaterCum(j) = calc_cWatercutWaterCum(j - 1) + calc_cWatercutWaterRate(j) * (DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j)) + 1)
+            calc_cWatercutWaterCum(j) = calc_cWatercutWaterCum(j - 1) + calc_cWatercutWaterRate(j) * DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j))
 
             ccWatercutMonths = j
 
@@ -983,7 +984,7 @@ Partial Public Class frmMain
               calc_cWatercutOilRate(j) = calc_cWatercutOilRate(j - 1)
               i = 0
 
-              calc_cWatercutOilCum(j) = calc_cWatercutOilCum(j - 1) + calc_cWatercutOilRate(j) * (DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j)) + 1)
+              calc_cWatercutOilCum(j) = calc_cWatercutOilCum(j - 1) + calc_cWatercutOilRate(j) * DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j))
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
@@ -1021,7 +1022,7 @@ Partial Public Class frmMain
               calc_cWatercutOilRate(j) = calc_cWatercutOilRate(j - 1)
               i = 0
 
-              calc_cWatercutOilCum(j) = calc_cWatercutOilCum(j - 1) + calc_cWatercutOilRate(j) * (DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j)) + 1)
+              calc_cWatercutOilCum(j) = calc_cWatercutOilCum(j - 1) + calc_cWatercutOilRate(j) * DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j))
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
@@ -1050,7 +1051,7 @@ Partial Public Class frmMain
 
             End If
 
-            calc_cWatercutWaterCum(j) = calc_cWatercutWaterCum(j - 1) + calc_cWatercutWaterRate(j) * (DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j)) + 1)
+            calc_cWatercutWaterCum(j) = calc_cWatercutWaterCum(j - 1) + calc_cWatercutWaterRate(j) * DateDiff(DateInterval.Day, calc_cWatercutMonth(j - 1), calc_cWatercutMonth(j))
 
             ccWatercutMonths = j
 
@@ -1084,9 +1085,9 @@ Partial Public Class frmMain
         pWORIntercept = Val(txtPInterceptWOR.Text)
         pWORFinalValue = Val(txtPFinalValueWOR.Text)
 
-        calc_cWORMonth(0) = calc_OilMonth(0)
-        calc_cWOROilRate(0) = calc_OilRate(0)
-        calc_cWOROilCum(0) = calc_OilCum(0)
+        calc_cWORMonth(0) = CalcMonths(NumMonths)
+        calc_cWOROilRate(0) = If(CalcRateOil, calc_OilRate(0), OilRate(NumMonths))
+        calc_cWOROilCum(0) = OilCum(NumMonths)
 
         calc_cWORWaterRate(0) = WaterRate(NumMonths)
         calc_cWORWaterCum(0) = WaterCum(NumMonths)
@@ -1132,7 +1133,7 @@ Partial Public Class frmMain
 
             ' WOR is water per unit of oil directly: a WOR of 2 at 100 of oil gives 200 of water.
             calc_cWORWaterRate(j) = calc_cWOR(j) * calc_cWOROilRate(j)
-            calc_cWORWaterCum(j) = calc_cWORWaterCum(j - 1) + calc_cWORWaterRate(j) * (DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j)) + 1)
+            calc_cWORWaterCum(j) = calc_cWORWaterCum(j - 1) + calc_cWORWaterRate(j) * DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j))
 
             ccWORMonths = j
 
@@ -1171,7 +1172,7 @@ Partial Public Class frmMain
             End If
 
             calc_cWORWaterRate(j) = calc_cWOR(j) * calc_cWOROilRate(j)
-            calc_cWORWaterCum(j) = calc_cWORWaterCum(j - 1) + calc_cWORWaterRate(j) * (DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j)) + 1)
+            calc_cWORWaterCum(j) = calc_cWORWaterCum(j - 1) + calc_cWORWaterRate(j) * DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j))
 
             ccWORMonths = j
 
@@ -1206,7 +1207,7 @@ Partial Public Class frmMain
               calc_cWOROilRate(j) = calc_cWOROilRate(j - 1)
               i = 0
 
-              calc_cWOROilCum(j) = calc_cWOROilCum(j - 1) + calc_cWOROilRate(j) * (DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j)) + 1)
+              calc_cWOROilCum(j) = calc_cWOROilCum(j - 1) + calc_cWOROilRate(j) * DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j))
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
@@ -1243,7 +1244,7 @@ Partial Public Class frmMain
               calc_cWOROilRate(j) = calc_cWOROilRate(j - 1)
               i = 0
 
-              calc_cWOROilCum(j) = calc_cWOROilCum(j - 1) + calc_cWOROilRate(j) * (DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j)) + 1)
+              calc_cWOROilCum(j) = calc_cWOROilCum(j - 1) + calc_cWOROilRate(j) * DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j))
 
               Do
                 ' This next line must be evaluated every time, as its updated cQoil and/or rateQwopr guess
@@ -1271,7 +1272,7 @@ Partial Public Class frmMain
 
             End If
 
-            calc_cWORWaterCum(j) = calc_cWORWaterCum(j - 1) + calc_cWORWaterRate(j) * (DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j)) + 1)
+            calc_cWORWaterCum(j) = calc_cWORWaterCum(j - 1) + calc_cWORWaterRate(j) * DateDiff(DateInterval.Day, calc_cWORMonth(j - 1), calc_cWORMonth(j))
 
             ccWORMonths = j
 

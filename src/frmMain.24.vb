@@ -45,13 +45,13 @@ Partial Public Class frmMain
         Else
             newEarlyValue = CInt(udEarly.Value)
             If newEarlyValue < oldEarlyValue Then
-                ' Each change scales Nw by (11 - step)/11. Raising by 1 multiplies by 10/11 (1.5
+                ' Each unit of change scales Nw by 10/11. Raising by 1 multiplies by 10/11 (1.5
                 ' to 1.364) and lowering by 1 divides by it, so a step up and back restores Nw. A
-                ' jump of 2 uses 9/11, not (10/11)², so the result depends on the step sizes
-                ' taken, not only on the final value. While Nw is still 0, scaling leaves it 0.
-                Nw /= (11 - Math.Abs(oldEarlyValue - newEarlyValue)) / 11
+                ' jump of 2 uses (10/11)², so the result depends only on the final value, not on
+                ' the step sizes taken. While Nw is still 0, scaling leaves it 0.
+                Nw /= (10 / 11) ^ Math.Abs(oldEarlyValue - newEarlyValue)
             ElseIf newEarlyValue > oldEarlyValue Then
-                Nw *= (11 - Math.Abs(oldEarlyValue - newEarlyValue)) / 11
+                Nw *= (10 / 11) ^ Math.Abs(oldEarlyValue - newEarlyValue)
             End If
             oldEarlyValue = newEarlyValue
             Water_NpNfw()
@@ -74,9 +74,9 @@ Partial Public Class frmMain
             newLateValue = CInt(udLate.Value)
             If newLateValue < oldLateValue Then
                 ' Same scaling as the early control, applied to No.
-                No /= (11 - Math.Abs(oldLateValue - newLateValue)) / 11
+                No /= (10 / 11) ^ Math.Abs(oldLateValue - newLateValue)
             ElseIf newLateValue > oldLateValue Then
-                No *= (11 - Math.Abs(oldLateValue - newLateValue)) / 11
+                No *= (10 / 11) ^ Math.Abs(oldLateValue - newLateValue)
             End If
             oldLateValue = newLateValue
             Water_NpNfw()
@@ -125,9 +125,9 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        If Not txtInPlace.Text = "" Then
+        If Val(txtInPlace.Text) > 0 Then
             ' In-place volume is entered in millions: 50 becomes 50,000,000, so a cumulative of
-            ' 10,000,000 plots at 0.2.
+            ' 10,000,000 plots at 0.2. Text that reads as no volume is asked for again.
             Pirt = (Val(txtInPlace.Text) * 1000000)
         Else
             boxMsg = "Please input a value for " & lblInPlace.Text

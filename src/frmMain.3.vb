@@ -28,9 +28,9 @@ Partial Public Class frmMain
         Dim j As Integer
 
         SorterFields = "FieldNameFull ASC"
-        ' The name is upper-cased before it goes into the filter. The same filter is reused for
-        ' the detail, age, rate and well tables.
-        FindFields = "FieldNameFull='" & StrConv(SelFieldName, vbUpperCase) & "'"
+        ' The name is upper-cased, and an apostrophe doubled, before it goes into the filter. The
+        ' same filter is reused for the detail, age, rate and well tables.
+        FindFields = "FieldNameFull='" & StrConv(SelFieldName, vbUpperCase).Replace("'", "''") & "'"
 
         FoundFields = tblFieldDetails.Select(FindFields, SorterFields)
         ' With no match, every control keeps the previous field's values.
@@ -51,7 +51,7 @@ Partial Public Class frmMain
             End If
 
             If Not IsDBNull(FoundFields(0)!Quadrant) Then
-                Me.txtQuadrant.Text = StrConv(FoundFields(0)!Quadrant, vbProperCase) & "/" & StrConv(FoundFields(0)!Block, vbProperCase)
+                Me.txtQuadrant.Text = StrConv(FoundFields(0)!Quadrant, vbProperCase) & "/" & StrConv(Convert.ToString(FoundFields(0)!Block), vbProperCase)
             End If
             If Not IsDBNull(FoundFields(0)!Operator) Then
                 Me.txtOperator.Text = StrConv(FoundFields(0)!Operator, vbProperCase)
@@ -219,13 +219,13 @@ Partial Public Class frmMain
             Else
                 UltRecoveryOil = 0
             End If
-            ' Missing keys default to "Exponential" and to index -1.
+            ' Missing keys default to "Exponential", to index -1 and to 0.
             DecTypeOil = mySaveFile.Read(Me.txtFieldName.Text, "DecTypeOil", "Exponential")
             DecRootOil = CInt(mySaveFile.Read(Me.txtFieldName.Text, "DecRootOil", "-1"))
             PredQpiOil = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredQpiOil", "-1"))
             PredQaOil = Val(mySaveFile.Read(Me.txtFieldName.Text, "PredQaOil", ""))
-            nValueOil = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "nValueOil", ""))
-            DValueOil = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "DValueOil", ""))
+            nValueOil = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "nValueOil", "0"))
+            DValueOil = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "DValueOil", "0"))
 
             ' Only the fluid now shown gets its controls filled. The other fluid's values stay in
             ' the variables until that chart is chosen.
@@ -281,8 +281,8 @@ Partial Public Class frmMain
             DecRootGas = CInt(mySaveFile.Read(Me.txtFieldName.Text, "DecRootGas", "-1"))
             PredQpiGas = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredQpiGas", "-1"))
             PredQaGas = Val(mySaveFile.Read(Me.txtFieldName.Text, "PredQaGas", ""))
-            nValueGas = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "nValueGas", ""))
-            DValueGas = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "DValueGas", ""))
+            nValueGas = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "nValueGas", "0"))
+            DValueGas = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "DValueGas", "0"))
 
             If Me.cboChartTime.SelectedIndex = 1 Then  'Gas is shown
                 If DecTypeGas = "Exponential" Then
@@ -360,10 +360,10 @@ Partial Public Class frmMain
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select1Y2", "") = "") Then SelectCumY(1, 2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select1Y2", ""))
             ' "False" as default means a regression with no saved setting uses a linear Y axis.
             RegressLogY(1) = CBool(mySaveFile.Read(Me.txtFieldName.Text, "Regress1LogY", "False"))
-            cIntercept(1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept1", ""))
-            mGradient(1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient1", ""))
+            cIntercept(1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept1", "0"))
+            mGradient(1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient1", "0"))
             PredCum1Qi = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredCum1i", "-1"))
-            PredCum1Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum1Qa", ""))
+            PredCum1Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum1Qa", "0"))
             ' A zero gradient or intercept shows as blank, so a saved zero looks the same as an
             ' unsaved one.
             If Not (mGradient(1) = 0) Then
@@ -394,10 +394,10 @@ Partial Public Class frmMain
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select2Y1", "") = "") Then SelectCumY(2, 1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select2Y1", ""))
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select2Y2", "") = "") Then SelectCumY(2, 2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select2Y2", ""))
             RegressLogY(2) = CBool(mySaveFile.Read(Me.txtFieldName.Text, "Regress2LogY", "False"))
-            cIntercept(2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept2", ""))
-            mGradient(2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient2", ""))
+            cIntercept(2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept2", "0"))
+            mGradient(2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient2", "0"))
             PredCum2Qi = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredCum2i", "-1"))
-            PredCum2Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum2Qa", ""))
+            PredCum2Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum2Qa", "0"))
             If Not (mGradient(2) = 0) Then
                 Me.txtPGradientGas.Text = CStr(mGradient(2))
             Else
@@ -423,10 +423,10 @@ Partial Public Class frmMain
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select3Y1", "") = "") Then SelectCumY(3, 1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select3Y1", ""))
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select3Y2", "") = "") Then SelectCumY(3, 2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select3Y2", ""))
             RegressLogY(3) = CBool(mySaveFile.Read(Me.txtFieldName.Text, "Regress3LogY", "False"))
-            cIntercept(3) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept3", ""))
-            mGradient(3) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient3", ""))
+            cIntercept(3) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept3", "0"))
+            mGradient(3) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient3", "0"))
             PredCum3Qi = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredCum3i", "-1"))
-            PredCum3Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum3Qa", ""))
+            PredCum3Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum3Qa", "0"))
             If Not (mGradient(3) = 0) Then
                 Me.txtPGradientOilcut.Text = CStr(mGradient(3))
             Else
@@ -452,10 +452,10 @@ Partial Public Class frmMain
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select4Y1", "") = "") Then SelectCumY(4, 1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select4Y1", ""))
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select4Y2", "") = "") Then SelectCumY(4, 2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select4Y2", ""))
             RegressLogY(4) = CBool(mySaveFile.Read(Me.txtFieldName.Text, "Regress4LogY", "False"))
-            cIntercept(4) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept4", ""))
-            mGradient(4) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient4", ""))
+            cIntercept(4) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept4", "0"))
+            mGradient(4) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient4", "0"))
             PredCum4Qi = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredCum4i", "-1"))
-            PredCum4Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum4Qa", ""))
+            PredCum4Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum4Qa", "0"))
             If Not (mGradient(4) = 0) Then
                 Me.txtPGradientWatercut.Text = CStr(mGradient(4))
             Else
@@ -481,10 +481,10 @@ Partial Public Class frmMain
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select5Y1", "") = "") Then SelectCumY(5, 1) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select5Y1", ""))
             If Not (mySaveFile.Read(Me.txtFieldName.Text, "Select5Y2", "") = "") Then SelectCumY(5, 2) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "Select5Y2", ""))
             RegressLogY(5) = CBool(mySaveFile.Read(Me.txtFieldName.Text, "Regress5LogY", "False"))
-            cIntercept(5) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept5", ""))
-            mGradient(5) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient5", ""))
+            cIntercept(5) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "cIntercept5", "0"))
+            mGradient(5) = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "mGradient5", "0"))
             PredCum5Qi = CInt(mySaveFile.Read(Me.txtFieldName.Text, "PredCum5i", "-1"))
-            PredCum5Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum5Qa", ""))
+            PredCum5Qa = CDbl(mySaveFile.Read(Me.txtFieldName.Text, "PredCum5Qa", "0"))
             If Not (mGradient(5) = 0) Then
                 Me.txtPGradientWOR.Text = CStr(mGradient(5))
             Else

@@ -407,6 +407,8 @@ Partial Public Class frmMain
                         End If
                         If VoidCum(n) > 0 Then
                             .Series.Item("Cumulative Voidage Replacement").Points.AddXY(CalcMonths(n), New Object() {VoidCum(n)})
+                        Else
+                            .Series.Item("Cumulative Voidage Replacement").Points.AddXY(CalcMonths(n), New Object() {Double.NaN})
                         End If
                         If OCUT(n) > 0 Then
                             .Series.Item("Oilcut").Points.AddXY(CalcMonths(n), New Object() {OCUT(n)})

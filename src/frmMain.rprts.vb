@@ -264,16 +264,15 @@ Partial Public Class frmMain
                     End With
 
                     'InPlace (OOIP or OGIP)
-                    If txtInPlace.Text <> "" Then
+                    If Val(txtInPlace.Text) > 0 Then
                         ' The text box holds the in-place volume in millions, so an entry of 2.5
-                        ' gives 2,500,000. Val returns 0 for text that does not start with a
-                        ' number, and then the Watercut2 x values become infinite, or NaN where
-                        ' cumulative oil is also zero.
+                        ' gives 2,500,000.
                         InPlace = Val(txtInPlace.Text) * (1000000)
                     Else
-                        ' With no in-place volume entered, the last cumulative oil value is used
-                        ' instead, so Watercut2 runs from 0 to 1 as a fraction of final recovery.
-                        ' For example, 100,000 produced out of a final 400,000 plots at x = 0.25.
+                        ' With no in-place volume entered, or text that reads as none, the last
+                        ' cumulative oil value is used instead, so Watercut2 runs from 0 to 1 as a
+                        ' fraction of final recovery. For example, 100,000 produced out of a final
+                        ' 400,000 plots at x = 0.25. A field with no oil yet gets no such points.
                         InPlace = OilCum(NoPoints)
                     End If
 
@@ -314,7 +313,7 @@ Partial Public Class frmMain
                         ' This series is filled only when the field type text is exactly "Oil",
                         ' and the match is case-sensitive. Its x value is recovery as a fraction
                         ' of in-place volume, not cumulative volume.
-                        If WCUT(kk) > 0 And txtFieldType.Text = "Oil" Then .Series("Watercut2").Points.AddXY(OilCum(kk) / InPlace, WCUT(kk))
+                        If WCUT(kk) > 0 And txtFieldType.Text = "Oil" And InPlace > 0 Then .Series("Watercut2").Points.AddXY(OilCum(kk) / InPlace, WCUT(kk))
 
                         ' The sums include zero and negative values and are only tested for being
                         ' greater than zero, so a mix of signs could sum to zero or less and hide

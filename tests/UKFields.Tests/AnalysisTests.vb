@@ -73,12 +73,39 @@ Public Class AnalysisTests
             ' Harmonic recovery at 50 Mcf/d from the gas picks: Gp to the first pick plus qi / D ln(qi / qa).
             Dim gp As Double = Total(rows, "GasVolumekm3", Mcf, p(0) + 1) + qi / Math.Round(d, 6) * Math.Log(qi / 50)
             Assert.Equal(gp, CDbl(Txt("txtNpa")), 1.0)
+            ' From the last rate: the curve through the first gas pick is moved to pass through the
+            ' last month's gas rate, and the recovery and date count from that pick.
+            Dim q1 As Double = CDbl(Txt("txtQi")), last As DataRow = rows(rows.Length - 1)
+            Dim q0 As Double = q1 + Rate(last, "GasVolumekm3", Mcf) - q1 / (1 + Math.Round(d, 6) * (Month(last) - Month(rows(p(0)))).TotalDays)
+            OnUi(Sub()
+                     Field(Main(), "cboPredQpi").SelectedIndex = 1
+                     Run(Main(), "btnPredict_Click", Nothing, EventArgs.Empty)
+                 End Sub)
+            Assert.Equal(Total(rows, "GasVolumekm3", Mcf, p(0) + 1) + q0 / Math.Round(d, 6) * Math.Log(q0 / 50), CDbl(Txt("txtNpa")), 1.0)
+            Assert.Equal(Format(DateAdd(DateInterval.Day, (q0 / 50 - 1) / Math.Round(d, 6), Month(rows(p(0)))), "dd-MMM-yyyy"), Txt("txtTa"))
         Finally
             OnUi(Sub()
                      Field(Main(), "rdoDecline1").Checked = True
+                     Field(Main(), "cboPredQpi").SelectedIndex = 0
                      Field(Main(), "cboChartTime").SelectedIndex = 0
                  End Sub)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub HyperbolicFitOfAnUnchangedRateFindsNoRootAndOffersNone()
+        ChooseField("Ashcombe")
+        OnUi(Sub()
+                 Field(Main(), "cboChartTime").SelectedIndex = 0
+                 SetText("txtQi", "1000", "txtQf", "1000", "txtTime", "365", "txtNp", "365000")
+                 Field(Main(), "rdoDecline3").Checked = True
+                 Try
+                     Run(Main(), "btnCalcDecRate_Click", Nothing, EventArgs.Empty)
+                     Assert.Equal(0, Field(Main(), "cboRoot").Items.Count)
+                 Finally
+                     Field(Main(), "rdoDecline1").Checked = True
+                 End Try
+             End Sub)
     End Sub
 
     <Fact>
@@ -173,6 +200,38 @@ Public Class AnalysisTests
                                                 End Sub)
         Assert.Contains(said, Function(t) t.Contains("Input value cannot exceed 20"))
         OnUi(Sub() Field(Main(), "udEarly").Value = 0)
+    End Sub
+
+    <Fact>
+    Public Sub CurvatureTypedInOneStepScalesTheWaterExponentAsSingleStepsDo()
+        ChooseField("Ashcombe")
+        Dim before, after As Double
+        Answering(Sub()
+                      Dim early As NumericUpDown = Field(Main(), "udEarly")
+                      SetText("txtInPlace", "210", "txtRF", "40", "txtAbandfw", "95")
+                      early.Value = 0
+                      Run(Main(), "Water_NpNfw")
+                      before = Field(Main(), "Nw")
+                      early.Value = 15
+                      after = Field(Main(), "Nw")
+                      early.Value = 0
+                      SetText("txtInPlace", "", "txtRF", "", "txtAbandfw", "")
+                  End Sub)
+        Assert.Equal(before * (10 / 11) ^ 15, after, 9)
+    End Sub
+
+    <Fact>
+    Public Sub FieldWithNothingSavedOpensWithBlankForecastInputs()
+        Dim ini As String = IO.Path.Combine(Application.StartupPath, "UKFields.ini")
+        Dim original As String = IO.File.ReadAllText(ini)
+        Try
+            IO.File.WriteAllText(ini, "")
+            ChooseField("Halverton")
+            Assert.Equal({"Halverton", "", "", "", ""}, {Txt("txtFieldName"), Txt("txtPaValueOil"), Txt("txtPnValueOil"), Txt("txtPGradientOil"), Txt("txtPInterceptOil")})
+        Finally
+            IO.File.WriteAllText(ini, original)
+            ChooseField("Halverton")
+        End Try
     End Sub
 
     <Fact>

@@ -113,6 +113,17 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub InPlaceVolumeThatIsNotANumberIsAskedForAgain()
+        ChooseField("Ashcombe")
+        Dim said As List(Of String) = Answering(Sub()
+                                                    SetText("txtInPlace", "unknown", "txtRF", "40", "txtAbandfw", "95")
+                                                    Run(Main(), "txtInPlace_Validated", Nothing, EventArgs.Empty)
+                                                    SetText("txtInPlace", "", "txtRF", "", "txtAbandfw", "")
+                                                End Sub)
+        Assert.Contains(said, Function(t) t.Contains("Please input a value for STOIIP"))
+    End Sub
+
+    <Fact>
     Public Sub SavedCumulativeVoidageChoiceIsRestoredAtStart()
         OnUi(Sub()
                  Dim f As UKFields.frmMain = Main()
@@ -180,6 +191,7 @@ Public Class ChartTests
     Public Sub SaveChartWritesAPngOfTheChart()
         ChooseField("Ashcombe")
         AssertSavesPng(Sub() Field(Main(), "ctmnuSaveChartTime").PerformClick(), "Active chart saved successfully", Field(Main(), "chartTime"))
+        AssertSavesPng(Sub() Field(Main(), "ctmnuSaveChartTime").PerformClick(), "Active chart saved successfully", Field(Main(), "chartTime"), ".PNG")
     End Sub
 
     <Fact>
@@ -187,9 +199,9 @@ Public Class ChartTests
         AssertSavesPng(Sub() Field(Main(), "btnScreenCapture").PerformClick(), "Screen capture saved successfully", Main())
     End Sub
 
-    ''' <summary>Answers the save dialog the action opens with a new file, which must be a PNG the size of what was saved.</summary>
-    Private Shared Sub AssertSavesPng(ByVal action As Action, ByVal message As String, ByVal saved As Control)
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ukfields-" & Guid.NewGuid().ToString("N") & ".png")
+    ''' <summary>Answers the save dialog the action opens with a new file of that ending, which must be a PNG the size of what was saved.</summary>
+    Private Shared Sub AssertSavesPng(ByVal action As Action, ByVal message As String, ByVal saved As Control, Optional ByVal ending As String = ".png")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ukfields-" & Guid.NewGuid().ToString("N") & ending)
         Try
             Dim said As List(Of String) = Answering(action, file)
             Assert.Contains(said, Function(t) t.Contains(message))

@@ -41,6 +41,12 @@ Public Class PredictionTests
                  Assert.Equal(Format(expected(0), "#,##0.0"), CStr(grid(1, 1)))
                  Assert.Equal(Format(last.AddMonths(n), "MMM-yyyy"), CStr(grid(n + 1, 0)))
                  Assert.Equal(Format(expected(n), "#,##0.0"), CStr(grid(n + 1, 1)))
+                 ' The cumulative adds each month's rate over the days since the month before.
+                 Dim cum As Double = Total(rows, "OilVolumem3", Bbl, rows.Length)
+                 For k As Integer = 1 To n
+                     cum += expected(k) * (last.AddMonths(k) - last.AddMonths(k - 1)).TotalDays
+                 Next
+                 Assert.Equal(cum, CDbl(grid(n + 1, 2)), 1.0)
                  Dim chart As Chart = Field(Main(), "chartPrediction")
                  Dim forecast As Series = chart.Series("Time Analysis Oil Rate")
                  Assert.True(forecast.Enabled)
@@ -79,14 +85,54 @@ Public Class PredictionTests
                      Assert.True(byTime.Points.Count > 1)
                      Assert.True(byCum.Points.Count > 1)
                      Assert.Equal(q1 * Math.Exp(-fit(2) * (last - t1).TotalDays), byTime.Points(0).YValues(0), 0.001)
+                     Assert.Equal(q1 * Math.Exp(-fit(2) * (last.AddMonths(1) - t1).TotalDays), byTime.Points(1).YValues(0), 0.001)
                      Assert.Equal(c + m * Total(rows, "GasVolumekm3", Mcf, rows.Length), byCum.Points(0).YValues(0), 0.001)
+                     ' Harmonic from the last rate: the curve through the gas pick, moved to pass
+                     ' through the last month's gas rate.
+                     Field(Main(), "cboPDeclineGas").SelectedIndex = 1
+                     Field(Main(), "cboPInitRateGas").SelectedIndex = 1
+                     Run(Main(), "btnCalcPredictions_Click", Nothing, EventArgs.Empty)
+                     Dim shift As Double = Rate(rows(rows.Length - 1), "GasVolumekm3", Mcf) - q1 / (1 + fit(2) * (last - t1).TotalDays)
+                     Assert.Equal(q1 / (1 + fit(2) * (last.AddMonths(1) - t1).TotalDays) + shift, chart.Series("Time Analysis Gas Rate").Points(1).YValues(0), 0.001)
                  End Sub)
         Finally
             OnUi(Sub()
+                     Field(Main(), "cboPDeclineGas").SelectedIndex = 0
+                     Field(Main(), "cboPInitRateGas").SelectedIndex = 0
                      Field(Main(), "cboChartTime").SelectedIndex = 0
                      Field(Main(), "cboChartCumulative").SelectedIndex = 0
                      Field(Main(), "cboChartPred").SelectedIndex = 0
                  End Sub)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub OilcutForecastAgainstCumulativeStartsAtThisFieldsLastMonth()
+        Dim last As DataRow = Months("Ashcombe").Last()
+        Dim first() As String = Nothing
+        Dim said As List(Of String) = Answering(Sub()
+                 ' A time forecast for another field first: its months must not start this one.
+                 ChooseField("Dunmere")
+                 SetText("txtPaValueOil", "0.001", "txtPFinalRateOil", "5000", "txtPaValueGas", "", "txtPGradientOil", "",
+                         "txtPGradientGas", "", "txtPGradientOilcut", "", "txtPGradientWatercut", "", "txtPGradientWOR", "")
+                 Field(Main(), "cboPDeclineOil").SelectedIndex = 0
+                 Field(Main(), "cboPInitRateOil").SelectedIndex = 1
+                 Run(Main(), "btnCalcPredictions_Click", Nothing, EventArgs.Empty)
+                 ChooseField("Ashcombe")
+                 SetText("txtPaValueOil", "", "txtPGradientOil", "-0.001", "txtPInterceptOil", "0", "txtPFinalValueOil", "1000",
+                         "txtPGradientOilcut", "-0.00000001", "txtPInterceptOilcut", "0", "txtPFinalValueOilcut", "0.01")
+                 Field(Main(), "chkCumOil").Checked = False
+                 Field(Main(), "chkCumOilcut").Checked = False
+                 Field(Main(), "cboPInitValueOil").SelectedIndex = 1
+                 Field(Main(), "cboPInitValueOilcut").SelectedIndex = 1
+                 Field(Main(), "cboConvertTime").SelectedIndex = 1
+                 Run(Main(), "btnCalcPredictions_Click", Nothing, EventArgs.Empty)
+                 Dim grid As Object = Field(Main(), "gridPrediction")
+                 first = {CStr(grid(1, 12)), CStr(grid(1, 13))}
+                 Field(Main(), "cboConvertTime").SelectedIndex = 0
+                 SetText("txtPGradientOil", "", "txtPGradientOilcut", "")
+             End Sub)
+        Assert.Empty(said)
+        Assert.Equal({Format(CDate(last("Month")), "MMM-yyyy"), Format(Rate(last, "OilVolumem3", Bbl), "#,##0.0")}, first)
     End Sub
 End Class
