@@ -486,9 +486,7 @@ L1:
 				If .ShowDialog = Windows.Forms.DialogResult.OK Then
 					' The extension match ignores case. Any ending other than bmp, jpg or jpeg is
 					' written as PNG, so every OK from the dialog writes the file.
-					If .FileName.ToLower.EndsWith("png") Then
-						ChartName.SaveAsImage(.FileName, Dundas.Charting.WinControl.ChartImageFormat.Png)
-					ElseIf .FileName.ToLower.EndsWith("bmp") Then
+					If .FileName.ToLower.EndsWith("bmp") Then
 						ChartName.SaveAsImage(.FileName, Dundas.Charting.WinControl.ChartImageFormat.Bmp)
 					ElseIf .FileName.ToLower.EndsWith("jpg") Or .FileName.ToLower.EndsWith("jpeg") Then
 						ChartName.SaveAsImage(.FileName, Dundas.Charting.WinControl.ChartImageFormat.Jpeg)
