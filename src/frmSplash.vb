@@ -1,6 +1,6 @@
 Public Class frmSplash
 
-    Private Sub frmSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSplash_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         For intOpacity As Integer = 0 To 300
             ' 301 steps raise opacity from 0 to 1; DoEvents repaints each step.
