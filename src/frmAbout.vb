@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports DD = UKFields.DialogsAndDialogUtilities
 
 Public Class frmAbout
     Inherits System.Windows.Forms.Form

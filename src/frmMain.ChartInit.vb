@@ -1,5 +1,3 @@
-Imports UKFields.Utilities
-Imports UKFields.General_Utilities
 Imports System.Text.StringBuilder
 
 
@@ -8,7 +6,6 @@ Imports DevComponents.DotNetBar
 Imports Dundas.Charting.WinControl
 Imports Charting = Dundas.Charting.WinControl
 
-Imports UKOOA = UKFields.Utilities.UKOOA
 
 Partial Public Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm

@@ -1,8 +1,6 @@
 Imports C1.Win.C1FlexGrid
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports UKFields.Shared_Variables
-Imports UKFields.ModuleFunctions
-Imports UKFields.FluidProperties
 
 
 Partial Public Class frmMain

@@ -1,8 +1,5 @@
 Imports System.Data.OleDb
-Imports DundasWinChart
 Imports C1.Win.C1FlexGrid
-Imports C1.C1Excel
-Imports PelvezoSoftware
 Imports C1.Win.C1Command
 Imports C1.Win.C1Ribbon
 

@@ -1,5 +1,5 @@
 Imports System
-Imports DUNDAS.CHARTING.WINCONTROL
+Imports Dundas.Charting.WinControl
 Imports C1.Win.C1FlexGrid
 
 Partial Public Class frmMain

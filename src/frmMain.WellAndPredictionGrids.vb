@@ -1,5 +1,4 @@
 Imports System.Drawing.Printing
-Imports DevComponents.DotNetBar2
 Imports C1.Win.C1Ribbon
 Imports Dundas.Charting.WinControl
 Imports System.Math
