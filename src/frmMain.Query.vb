@@ -103,7 +103,7 @@ Partial Public Class frmMain
 
                 If Not IsDBNull(FoundFields(0)!STOOIP_MMBO) Then
                     ' 0.158987 converts barrels to cubic metres, e.g. 100 MMstb x 0.158987 = 15.9.
-                    Me.txtSTOIIP.Text = Format(CDbl(FoundFields(0)!STOOIP_MMBO) * 0.15898730400000016, "#,##0.0")
+                    Me.txtSTOIIP.Text = Format(CDbl(FoundFields(0)!STOOIP_MMBO) * bbltometre3, "#,##0.0")
                 Else
                     Me.txtSTOIIP.Text = ""
                 End If
