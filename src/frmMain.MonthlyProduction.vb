@@ -232,17 +232,17 @@ Partial Public Class frmMain
                         If Not IsDBNull(qDataRow(iii - 1).Item("OilVolumem3")) Then
                             ' Converts m3 to barrels at 6.2898 bbl per m3, so 100 m3 adds about
                             ' 629 stb.
-                            OilVol(ii) = OilVol(ii) + CDbl(qDataRow(iii - 1).Item("OilVolumem3")) * 6.2898104115282
+                            OilVol(ii) = OilVol(ii) + CDbl(qDataRow(iii - 1).Item("OilVolumem3")) * metre3tobbl
                         End If
                         If Not IsDBNull(qDataRow(iii - 1).Item("GasVolumekm3")) Then
                             ' One km3 is 35.3147 Mcf, so 10 km3 adds about 353 Mcf.
                             GasVol(ii) = GasVol(ii) + CDbl(qDataRow(iii - 1).Item("GasVolumekm3")) * 35.3146667214886
                         End If
                         If Not IsDBNull(qDataRow(iii - 1).Item("ProducedWaterVolumem3")) Then
-                            WaterVol(ii) = WaterVol(ii) + CDbl(qDataRow(iii - 1).Item("ProducedWaterVolumem3")) * 6.2898104115282
+                            WaterVol(ii) = WaterVol(ii) + CDbl(qDataRow(iii - 1).Item("ProducedWaterVolumem3")) * metre3tobbl
                         End If
                         If Not IsDBNull(qDataRow(iii - 1).Item("InjectedWaterVolumem3")) Then
-                            WINJVol(ii) = WINJVol(ii) + CDbl(qDataRow(iii - 1).Item("InjectedWaterVolumem3")) * 6.2898104115282
+                            WINJVol(ii) = WINJVol(ii) + CDbl(qDataRow(iii - 1).Item("InjectedWaterVolumem3")) * metre3tobbl
                         End If
                         If Not IsDBNull(qDataRow(iii - 1).Item("InjectedGasVolumem3")) Then
                             GINJVol(ii) = GINJVol(ii) + CDbl(qDataRow(iii - 1).Item("InjectedGasVolumem3")) * 35.3146667214886

@@ -107,12 +107,12 @@ Partial Public Class frmMain
                 ' 6.2898104115282 is barrels per cubic metre, so 100 m3 of oil or water becomes
                 ' 628.98 bbl. Gas is multiplied by 35.3146667214886 cubic feet per cubic metre,
                 ' and the column's prefix is kept.
-                If IsDBNull(qDataRow(i - 1).Item("MaxOilVolm3")) = False Then WellMaxOilVol(i) = CDbl(qDataRow(i - 1).Item("MaxOilVolm3")) * 6.2898104115282
+                If IsDBNull(qDataRow(i - 1).Item("MaxOilVolm3")) = False Then WellMaxOilVol(i) = CDbl(qDataRow(i - 1).Item("MaxOilVolm3")) * metre3tobbl
                 If IsDBNull(qDataRow(i - 1).Item("MaxGasVolkm3")) = False Then WellMaxGasVol(i) = CDbl(qDataRow(i - 1).Item("MaxGasVolkm3")) * 35.3146667214886
-                If IsDBNull(qDataRow(i - 1).Item("MaxWaterVolm3")) = False Then WellMaxWaterVol(i) = CDbl(qDataRow(i - 1).Item("MaxWaterVolm3")) * 6.2898104115282
-                If IsDBNull(qDataRow(i - 1).Item("SumOilVolm3")) = False Then WellSumOilVol(i) = CDbl(qDataRow(i - 1).Item("SumOilVolm3")) * 6.2898104115282
+                If IsDBNull(qDataRow(i - 1).Item("MaxWaterVolm3")) = False Then WellMaxWaterVol(i) = CDbl(qDataRow(i - 1).Item("MaxWaterVolm3")) * metre3tobbl
+                If IsDBNull(qDataRow(i - 1).Item("SumOilVolm3")) = False Then WellSumOilVol(i) = CDbl(qDataRow(i - 1).Item("SumOilVolm3")) * metre3tobbl
                 If IsDBNull(qDataRow(i - 1).Item("SumGasVolkm3")) = False Then WellSumGasVol(i) = CDbl(qDataRow(i - 1).Item("SumGasVolkm3")) * 35.3146667214886
-                If IsDBNull(qDataRow(i - 1).Item("SumWaterVolm3")) = False Then WellSumWaterVol(i) = CDbl(qDataRow(i - 1).Item("SumWaterVolm3")) * 6.2898104115282
+                If IsDBNull(qDataRow(i - 1).Item("SumWaterVolm3")) = False Then WellSumWaterVol(i) = CDbl(qDataRow(i - 1).Item("SumWaterVolm3")) * metre3tobbl
             ElseIf Shared_Variables.UKFieldsUnits = 1 Then
                 If IsDBNull(qDataRow(i - 1).Item("MaxOilVolm3")) = False Then WellMaxOilVol(i) = CDbl(qDataRow(i - 1).Item("MaxOilVolm3"))
                 If IsDBNull(qDataRow(i - 1).Item("MaxGasVolkm3")) = False Then WellMaxGasVol(i) = CDbl(qDataRow(i - 1).Item("MaxGasVolkm3"))
