@@ -10,14 +10,6 @@ Imports Charting = Dundas.Charting.WinControl
 Partial Public Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
-#Region " Controls "
-
-#End Region
-
-#Region " Chart Data Arrays "
-
-#End Region
-
 #Region " Local Variables - Used to store user choices for chart layout for application operations "
 	''' <summary>
 	''' At most one of these flags should be True at a time. InitChartTime sets all of them together
