@@ -4,8 +4,6 @@ Imports C1.Win.C1FlexGrid
 Partial Public Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
-    'data series arrays
-
     'display 
 
     Private Sum2WaterRate As Double
