@@ -7,8 +7,6 @@ Imports C1.Win.C1Ribbon
 Partial Public Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
-    'importing
-
 #Region "Grids"
     ''' <summary>
     ''' Copies row 0 as a header and rows 1 to NumMonths as data, 27 columns each (0 to 26), as
