@@ -40,11 +40,11 @@ Partial Public Class frmMain
     Private Sub cboChartTime_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cboChartTime.SelectedIndexChanged
         Try
             Dim Title As String
-            Dim OilSeriesInChart As Integer
+            Dim VoidageSeriesIndex As Integer
             ' The voidage series is turned off before any branch runs, so it comes back only
             ' through the check at the end, which needs both DispVoidage and SumCumWI > 0.
-            OilSeriesInChart = chartTime.Series.GetIndex("Cumulative Voidage Replacement")
-            If OilSeriesInChart > -1 Then
+            VoidageSeriesIndex = chartTime.Series.GetIndex("Cumulative Voidage Replacement")
+            If VoidageSeriesIndex > -1 Then
                 chartTime.Series("Cumulative Voidage Replacement").Enabled = False
             End If
             ' The units setting is read again on every selection, so a changed setting shows up
