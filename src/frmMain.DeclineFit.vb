@@ -370,8 +370,7 @@ Partial Public Class frmMain
 
             ' Show result
             ' N production at initial production rate
-            Dim c As Double = SelectNp(1, 1)
-            txtNpa.Text = Format(c + NCumProd, "#,##0.0")
+            txtNpa.Text = Format(SelectNp(1, 1) + NCumProd, "#,##0.0")
             If DeltaT > 0 Then
                 txtTa.Text = Format(DateAdd(DateInterval.Day, DeltaT, SelectT(1, 1)), "dd-MMM-yyyy")
             Else
@@ -488,8 +487,7 @@ Partial Public Class frmMain
 
             ' Show result
             ' N production at initial production rate
-            Dim c As Double = SelectNp(2, 1)
-            txtNpa.Text = Format(c + NCumProd, "#,##0.0")
+            txtNpa.Text = Format(SelectNp(2, 1) + NCumProd, "#,##0.0")
             If DeltaT > 0 Then
                 txtTa.Text = Format(DateAdd(DateInterval.Day, DeltaT, SelectT(2, 1)), "dd-MMM-yyyy")
 
