@@ -12,12 +12,6 @@ Imports System.ComponentModel
 Partial Public Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
-#Region " Windows Form Designer generated code "
-
-    ' Field declarations
-
-#End Region
-
 #Region "Production Prediction"
 
 
