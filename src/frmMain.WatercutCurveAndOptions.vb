@@ -4,10 +4,6 @@ Imports Dundas.Charting.WinControl
 Partial Public Class frmMain
     Inherits C1.Win.C1Ribbon.C1RibbonForm
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     Private Sub cboChartPred_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboChartPred.SelectedIndexChanged
         ' Only these five flags gate the redraw; CalcCumWatercut or CalcCumWOR alone doesn't
         ' trigger it.
