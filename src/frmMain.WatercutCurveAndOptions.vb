@@ -101,7 +101,7 @@ Partial Public Class frmMain
         Dim chtVar As Chart
         Dim j1 As Integer
         Dim k As Integer
-        Dim Macharoo As Chart
+        Dim chtCumulative As Chart
         Dim VL1 As Double
 
         'need to get rid of the prediction lines before recalculating
@@ -273,44 +273,44 @@ Partial Public Class frmMain
             NpN(j1) = Pw(j1) * RecFactor / a
         Next
 
-        Macharoo = chartCumulative
+        chtCumulative = chartCumulative
         '******************************************************************************
         '    now update the Cumulative plots to predicted data only to avoid scaling issues
         '******************************************************************************
 
-        If Macharoo.Series.GetIndex("Decline Regression") > -1 Then
-            Macharoo.Series.RemoveAt(Macharoo.Series.GetIndex("Decline Regression"))
+        If chtCumulative.Series.GetIndex("Decline Regression") > -1 Then
+            chtCumulative.Series.RemoveAt(chtCumulative.Series.GetIndex("Decline Regression"))
         End If
 
-        Macharoo.Series.Add("Decline Regression")
-        Macharoo.Series("Decline Regression").Type = SeriesChartType.Point
-        Macharoo.Series("Decline Regression").MarkerStyle = SelectMarkerRegression
-        Macharoo.Series("Decline Regression").BorderWidth = 2
-        Macharoo.Series("Decline Regression").MarkerSize = MarkerSize
-        Macharoo.Series("Decline Regression").Color = SelectColorRegression
-        If Macharoo.Series.GetIndex("Decline Regression2") > -1 Then
-            Macharoo.Series.RemoveAt(Macharoo.Series.GetIndex("Decline Regression2"))
+        chtCumulative.Series.Add("Decline Regression")
+        chtCumulative.Series("Decline Regression").Type = SeriesChartType.Point
+        chtCumulative.Series("Decline Regression").MarkerStyle = SelectMarkerRegression
+        chtCumulative.Series("Decline Regression").BorderWidth = 2
+        chtCumulative.Series("Decline Regression").MarkerSize = MarkerSize
+        chtCumulative.Series("Decline Regression").Color = SelectColorRegression
+        If chtCumulative.Series.GetIndex("Decline Regression2") > -1 Then
+            chtCumulative.Series.RemoveAt(chtCumulative.Series.GetIndex("Decline Regression2"))
         End If
 
 
-        Macharoo.Series.Add("Decline Regression2")
-        Macharoo.Series("Decline Regression2").Type = SeriesChartType.Line
-        Macharoo.Series("Decline Regression2").MarkerStyle = MarkerStyle.None
-        Macharoo.Series("Decline Regression2").BorderWidth = 2
-        Macharoo.Series("Decline Regression2").MarkerSize = MarkerSize
-        Macharoo.Series("Decline Regression2").Color = SelectColorRegression
-        Macharoo.Series("Decline Regression2").ShowInLegend = False
-        Macharoo.Series("Decline Regression2").ShadowOffset = SeriesShadowOffset
+        chtCumulative.Series.Add("Decline Regression2")
+        chtCumulative.Series("Decline Regression2").Type = SeriesChartType.Line
+        chtCumulative.Series("Decline Regression2").MarkerStyle = MarkerStyle.None
+        chtCumulative.Series("Decline Regression2").BorderWidth = 2
+        chtCumulative.Series("Decline Regression2").MarkerSize = MarkerSize
+        chtCumulative.Series("Decline Regression2").Color = SelectColorRegression
+        chtCumulative.Series("Decline Regression2").ShowInLegend = False
+        chtCumulative.Series("Decline Regression2").ShadowOffset = SeriesShadowOffset
         ' The point series gets only the two end points. The line series carries all 41 and is
         ' kept out of the legend, so the prediction has one legend entry.
-        Macharoo.Series("Decline Regression").Points.AddXY(NpN(1), fw(1))
-        Macharoo.Series("Decline Regression").Points.AddXY(NpN(VL1), fw(VL1))
+        chtCumulative.Series("Decline Regression").Points.AddXY(NpN(1), fw(1))
+        chtCumulative.Series("Decline Regression").Points.AddXY(NpN(VL1), fw(VL1))
 
         For k = 1 To VL1
-            Macharoo.Series("Decline Regression2").Points.AddXY(NpN(k), fw(k))
+            chtCumulative.Series("Decline Regression2").Points.AddXY(NpN(k), fw(k))
         Next
-        Macharoo.Invalidate()
-        Macharoo.ResetAutoValues()
+        chtCumulative.Invalidate()
+        chtCumulative.ResetAutoValues()
 
 
     End Sub
