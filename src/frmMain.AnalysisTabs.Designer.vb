@@ -9,7 +9,7 @@ Partial Class frmMain
         Dim ChartArea1 As Dundas.Charting.WinControl.ChartArea = New Dundas.Charting.WinControl.ChartArea
         Dim Legend1 As Dundas.Charting.WinControl.Legend = New Dundas.Charting.WinControl.Legend
         '
-        'TabControlPanel2 (continued from InitializeComponent)
+        'TabControlPanel2
         '
         Me.TabControlPanel2.Size = New System.Drawing.Size(1019, 780)
         Me.TabControlPanel2.Style.BackColor1.Color = System.Drawing.Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(251, Byte), Integer), CType(CType(255, Byte), Integer))
