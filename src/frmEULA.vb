@@ -19,11 +19,6 @@ Public Class frmEULA
 
     End Sub
 
-#Region " Windows Form Designer generated code "
-
-
-#End Region
-
     ''' <summary>
     ''' CreateParams is read when the window handle is created. The extra class style therefore
     ''' applies from the first time the form is shown. Changing it after the handle exists has no
