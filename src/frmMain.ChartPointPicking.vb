@@ -203,8 +203,6 @@ Partial Public Class frmMain
         End Select
     End Sub
     Private Sub chartTime_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chartTime.MouseDown
-        Dim i As Integer
-
         Dim hitTest As HitTestResult = chartTime.HitTest(e.X, e.Y)
         ' A point is recorded only when the combo index matches the plot, the matching flag is
         ' set, and the click lands on a data point. Clicks anywhere else do nothing, as do clicks
@@ -461,7 +459,6 @@ Partial Public Class frmMain
     ''' the combo index plus one.
     ''' </summary>
     Private Sub chartCumulative_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles chartCumulative.MouseDown
-        Dim i As Integer
         Dim hitTest As HitTestResult = chartCumulative.HitTest(e.X, e.Y)
         ' A click on a picked marker records nothing: its index is not a month.
         If hitTest.ChartElementType = ChartElementType.DataPoint AndAlso hitTest.Series.Name = "Decline Regression" Then Exit Sub

@@ -21,14 +21,11 @@ Partial Public Class frmMain
         Dim PredNpa As Double 'This predicts the Np given a certain rate e.g. when the rate has been if X months
         Dim PredNpi As Double 'This is the initial value for the prediction
         Dim PredNpf As Double 'This is the final value for the prediction e.g. abandonment rate
-        Dim PredNpGradient As Double
-        Dim PredNpIntercept As Double
 
         Const CaptionPredict As String = "Please input a value"
         Dim strE As String
         Dim mySty As MsgBoxStyle = MsgBoxStyle.Critical
 
-        Dim NpAbandonment As Double
         ' check valid input 
         ' gradient
         If txtGradient.Text <> "" Then

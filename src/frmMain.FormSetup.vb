@@ -222,7 +222,6 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.WaitCursor
 
         Dim i As Integer
-        Dim j As Integer
 
         'get location data
         FieldView.Nodes.Clear()

@@ -21,7 +21,7 @@ Partial Public Class frmMain
         Dim FoundRate() As DataRow     'Collection of all relevent Rate and Cumulative Production
         Dim FoundAge() As DataRow      'Collection of all relevent Age Data
         Dim FoundWells() As DataRow    'Collection of all relevent Well Summaries
-        Dim i, ix As Integer
+        Dim i As Integer
         Dim j As Integer
 
         SorterFields = "FieldNameFull ASC"

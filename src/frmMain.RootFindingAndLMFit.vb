@@ -340,7 +340,7 @@ handler: Bad = True
     End Sub
     Private Sub LMAlpha(ByVal Method As String, ByRef X() As Double, ByRef Y() As Double, ByRef NData As Long, ByRef A() As Double, ByRef Alpha(,) As Double, ByRef Beta() As Double, ByRef Chisq As Double)
         'Evaluate with new parameters
-        Dim I, J, K, M As Long
+        Dim I, J, K As Long
         Dim YM, DyDa() As Double
         Dim Dummy As Double
         Dim Wt As Double
