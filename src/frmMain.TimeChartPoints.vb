@@ -90,11 +90,11 @@ Partial Public Class frmMain
                     With .Series.Item("Oil Rate")
                         ' The X values from CalcMonths are treated as dates, so the axis shows
                         ' calendar months.
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
                         .ShowInLegend = True
                         ' Rates use a step line, so each month's rate is held flat until the next
                         ' month's value.
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.StepLine
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.StepLine
                         .MarkerStyle = Shared_Variables.SelectMarkerOilRate
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -107,9 +107,9 @@ Partial Public Class frmMain
 
                     .Series.Add("Gas Rate")
                     With .Series.Item("Gas Rate")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.StepLine
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.StepLine
                         .MarkerStyle = Shared_Variables.SelectMarkerGasRate
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -120,9 +120,9 @@ Partial Public Class frmMain
 
                     .Series.Add("Water Rate")
                     With .Series.Item("Water Rate")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.StepLine
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.StepLine
                         .MarkerStyle = Shared_Variables.SelectMarkerWaterRate
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -133,9 +133,9 @@ Partial Public Class frmMain
 
                     .Series.Add("Liquid Rate")
                     With .Series.Item("Liquid Rate")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.StepLine
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.StepLine
                         .MarkerStyle = Shared_Variables.SelectMarkerLiquidRate
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -146,9 +146,9 @@ Partial Public Class frmMain
 
                     .Series.Add("Water Injection Rate")
                     With .Series.Item("Water Injection Rate")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.StepLine
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.StepLine
                         .MarkerStyle = Shared_Variables.SelectMarkerWatInjRate
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -159,12 +159,12 @@ Partial Public Class frmMain
 
                     .Series.Add("Cumulative Oil")
                     With .Series.Item("Cumulative Oil")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
                         ' The cumulative series use the secondary Y axis, so their running totals
                         ' do not share a scale with the monthly rates on the primary axis.
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerOilCum
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -175,10 +175,10 @@ Partial Public Class frmMain
 
                     .Series.Add("Cumulative Gas")
                     With .Series.Item("Cumulative Gas")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerGasCum
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -189,10 +189,10 @@ Partial Public Class frmMain
 
                     .Series.Add("Cumulative Water")
                     With .Series.Item("Cumulative Water")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerWaterCum
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -203,10 +203,10 @@ Partial Public Class frmMain
 
                     .Series.Add("Cumulative Liquid")
                     With .Series.Item("Cumulative Liquid")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerLiquidCum
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -217,10 +217,10 @@ Partial Public Class frmMain
 
                     .Series.Add("Cumulative Water Injection")
                     With .Series.Item("Cumulative Water Injection")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerWatInjCum
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -231,10 +231,10 @@ Partial Public Class frmMain
 
                     .Series.Add("Cumulative Voidage Replacement")
                     With .Series.Item("Cumulative Voidage Replacement")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerWatInjCum
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -245,12 +245,12 @@ Partial Public Class frmMain
 
                     .Series.Add("Oilcut")
                     With .Series.Item("Oilcut")
-                        .XValueType = DUNDAS.CHARTING.WINCONTROL.ChartValueTypes.Date
+                        .XValueType = Dundas.Charting.WinControl.ChartValueTypes.Date
                         ' The cuts and ratios also use the secondary Y axis, which they share with
                         ' the cumulative series.
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerOilcut
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -261,9 +261,9 @@ Partial Public Class frmMain
                     .Series.Add("Watercut")
                     With .Series.Item("Watercut")
                         .XValueType = ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerWatercut
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -274,9 +274,9 @@ Partial Public Class frmMain
                     .Series.Add("WOR")
                     With .Series.Item("WOR")
                         .XValueType = ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerWOR
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -288,9 +288,9 @@ Partial Public Class frmMain
                     .Series.Add("GOR")
                     With .Series.Item("GOR")
                         .XValueType = ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerGOR
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -302,9 +302,9 @@ Partial Public Class frmMain
                     .Series.Add("CGR")
                     With .Series.Item("CGR")
                         .XValueType = ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerCGR
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
@@ -316,9 +316,9 @@ Partial Public Class frmMain
                     .Series.Add("WGR")
                     With .Series.Item("WGR")
                         .XValueType = ChartValueTypes.Date
-                        .YAxisType = DUNDAS.CHARTING.WINCONTROL.AxisType.Secondary
+                        .YAxisType = Dundas.Charting.WinControl.AxisType.Secondary
                         .ShowInLegend = True
-                        .Type = DUNDAS.CHARTING.WINCONTROL.SeriesChartType.Line
+                        .Type = Dundas.Charting.WinControl.SeriesChartType.Line
                         .MarkerStyle = Shared_Variables.SelectMarkerWGR
                         .BorderWidth = 2
                         .MarkerSize = Shared_Variables.MarkerSize
